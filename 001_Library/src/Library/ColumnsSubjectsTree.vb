@@ -1,0 +1,35 @@
+Namespace Library
+''' <summary>
+''' Columns of SubjectTree
+''' </summary>
+Public Enum ColumnsSubjectsTree
+    ''' <summary>
+    ''' Item ID
+    ''' </summary>
+    ID
+    ''' <summary>
+    ''' Item parent ID
+    ''' </summary>
+    ParentID
+    ''' <summary>
+    ''' Takes value 2, which puts Title at 3 and moves each later member up by one.
+    ''' </summary>
+    ChildsIDs
+    ''' <summary>
+    ''' Item title
+    ''' </summary>
+    Title
+    ''' <summary>
+    ''' Item left value
+    ''' </summary>
+    LeftValue
+    ''' <summary>
+    ''' Item right value
+    ''' </summary>
+    RightValue
+    ''' <summary>
+    ''' URL
+    ''' </summary>
+    URL
+End Enum
+End Namespace
