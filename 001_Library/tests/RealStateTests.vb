@@ -23,6 +23,7 @@ Public Class RealStateTests
         Dim frm As Form = OpenForm(strPath, cmb)
         frm.Location = New Point(123, 77)
         cmb.Items.AddRange(New Object() {"الصلاة", "الزكاة", "الصوم"})
+        Application.DoEvents()
         frm.Close()
 
         frm = OpenForm(strPath, cmb)
