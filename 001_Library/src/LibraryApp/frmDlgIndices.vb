@@ -21,7 +21,7 @@ Public Class frmDlgIndices
         tabIndices.TabPages.Clear()
         ' Only tabs backed by an index returned here are shown. The page's Tag keeps that IIndex,
         ' and every handler below casts it back.
-        Dim arrIndices As IIndex() = LibraryFacade.GetIndices
+        Dim arrIndices As IIndex() = Program.LibraryFacade.GetIndices
         For i As Integer = 0 To arrIndices.Length - 1
             Select Case arrIndices(i).Type
                 Case Library.IndicesTypes.Verses
@@ -37,13 +37,27 @@ Public Class frmDlgIndices
                     dgvcVersesSuraName.DataPropertyName = Library.ColumnsIndexVerses.SuraName.ToString
                     dgvcVersesAyaNo.DataPropertyName = Library.ColumnsIndexVerses.AyaNo.ToString
                     dgvVerses.DataSource = arrIndices(i).BindingSource
+                Case Library.IndicesTypes.Men
+                    tpIndicesMen.Text = arrIndices(i).Name
+                    tpIndicesMen.Tag = arrIndices(i)
+                    tabIndices.TabPages.Add(tpIndicesMen)
+                    dgvcMenID.DataPropertyName = Library.ColumnsIndexMen.ID.ToString
+                    dgvcMenText.DataPropertyName = Library.ColumnsIndexMen.Text.ToString
+                    dgvMen.DataSource = arrIndices(i).BindingSource
+                Case Library.IndicesTypes.Women
+                    tpIndicesWomen.Text = arrIndices(i).Name
+                    tpIndicesWomen.Tag = arrIndices(i)
+                    tabIndices.TabPages.Add(tpIndicesWomen)
+                    dgvcWomenID.DataPropertyName = Library.ColumnsIndexWomen.ID.ToString
+                    dgvcWomenText.DataPropertyName = Library.ColumnsIndexWomen.Text.ToString
+                    dgvWomen.DataSource = arrIndices(i).BindingSource
             End Select
         Next
 
         Me.m_indicestypes = indicestypes
 
         'connect scopes to cmbScopes
-        cmbScopes.DataSource = LibraryFacade.Scopes.ScopesBindingSource
+        cmbScopes.DataSource = Program.LibraryFacade.Scopes.ScopesBindingSource
         cmbScopes.DisplayMember = Library.Scopes.ColumnsScopes.Name.ToString
         cmbScopes.ValueMember = Library.Scopes.ColumnsScopes.ID.ToString
     End Sub
@@ -74,8 +88,8 @@ Public Class frmDlgIndices
             ' Load fills the grid and returns the item count, which is shown in the tab's count
             ' label.
             Case IndicesTypes.Verses : Me.tabIndices.SelectedTab = tpIndicesVerses : Me.lblVersesCount.Text = CType(tpIndicesVerses.Tag, IIndex).Load.ToString
-            Case IndicesTypes.Men : Me.tabIndices.SelectedTab = tpIndicesMen : Me.lblMenCount.Text = CType(tpIndicesVerses.Tag, IIndex).Load.ToString
-            Case IndicesTypes.Women : Me.tabIndices.SelectedTab = tpIndicesWomen : Me.lblWomenCount.Text = CType(tpIndicesVerses.Tag, IIndex).Load.ToString
+            Case IndicesTypes.Men : Me.tabIndices.SelectedTab = tpIndicesMen : Me.lblMenCount.Text = CType(tpIndicesMen.Tag, IIndex).Load.ToString
+            Case IndicesTypes.Women : Me.tabIndices.SelectedTab = tpIndicesWomen : Me.lblWomenCount.Text = CType(tpIndicesWomen.Tag, IIndex).Load.ToString
         End Select
         Cursor.Current = Cursors.Default
     End Sub
@@ -157,7 +171,7 @@ Public Class frmDlgIndices
         ' result's description.
         m_strTitle = "فهرس " & cIndex.Name & ": " & cIndex.SelectedItemGetText
 
-        Dim arrBooksIDs() As Integer = LibraryFacade.Scopes.GetCurrentScopeBooks
+        Dim arrBooksIDs() As Integer = Program.LibraryFacade.Scopes.GetCurrentScopeBooks
         ' perform the search
         Cursor.Current = Cursors.WaitCursor
         m_search = cIndex.SelectedItemSearch(arrBooksIDs)

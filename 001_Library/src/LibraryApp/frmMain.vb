@@ -72,6 +72,8 @@ Partial Public Class frmMain
         Dim popupIndices As CommandBarPopup = CType(CommandBars.ActiveMenuBar.Controls.Add(XTPControlType.xtpControlPopup, 0, "فهارس", -1, False), CommandBarPopup)
         Dim commandbarIndices = popupIndices.CommandBar.Controls
         commandbarIndices.Add(XTPControlType.xtpControlButton, 10301, "آيات", -1, False)
+        commandbarIndices.Add(XTPControlType.xtpControlButton, 10304, "رجال", -1, False)
+        commandbarIndices.Add(XTPControlType.xtpControlButton, 10305, "نساء", -1, False)
 
         ' Add the Search popup
         Dim popupSearch As CommandBarPopup = CType(CommandBars.ActiveMenuBar.Controls.Add(XTPControlType.xtpControlPopup, 0, "بحث", -1, False), CommandBarPopup)

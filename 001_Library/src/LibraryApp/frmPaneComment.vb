@@ -72,7 +72,10 @@ Partial Public Class frmPaneComment    'For displaying and creating book comment
     End Sub
 
     Private Sub tsbCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCancel.Click
-        LoadComment(m_nBookID, m_nParagraphID)
+        ' LoadComment skips the ids already shown, so they are cleared to read the stored comment again.
+        Dim nBookID As Integer = m_nBookID
+        m_nBookID = -1
+        LoadComment(nBookID, m_nParagraphID)
     End Sub
 
     Private Sub txtComment_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtComment.TextChanged

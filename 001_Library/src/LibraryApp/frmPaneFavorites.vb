@@ -1,4 +1,4 @@
-Imports LibraryApp.Library
+Imports Library
 
 
 Namespace LibraryApp
