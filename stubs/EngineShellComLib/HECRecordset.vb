@@ -68,7 +68,7 @@ Namespace EngineShellComLib
                 For Each node As XmlNode In nodes
                     straTexts.Add(node.Value)
                 Next
-                Dim strPlain As String = Regex.Replace(String.Join(" ", straTexts.ToArray()), "\s+", " ").Trim()
+                Dim strPlain As String = Regex.Replace(String.Join("", straTexts.ToArray()), "\s+", " ").Trim()
                 Dim matches As MatchCollection = EngineText.WordRegex.Matches(strPlain)
                 If nWords > 0 AndAlso matches.Count > nWords Then strPlain = strPlain.Substring(0, matches(nWords - 1).Index + matches(nWords - 1).Length)
                 Return strPlain
