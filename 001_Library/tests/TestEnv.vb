@@ -23,6 +23,36 @@ Friend Module TestEnv
         Next
     End Sub
 
+    Private m_library As Global.Library.LibraryFacade
+    Private m_xsltrans As Xml.Xsl.XslCompiledTransform
+
+    ''' <summary>The library as Program.Main creates it once the licence check has passed.</summary>
+    Public ReadOnly Property Library() As Global.Library.LibraryFacade
+        Get
+            If m_library Is Nothing Then
+                Prepare()
+                m_library = New Global.Library.LibraryFacade(GetType(Global.Library.LibraryFacade).Assembly.GetManifestResourceStream("ConfigFile.xml")) ' Program.ConfigurationFileStream once Program is in the build.
+            End If
+            Return m_library
+        End Get
+    End Property
+
+    ''' <summary>The embedded Library.xsl, loaded as Program.LibraryXSLTransform loads it.</summary>
+    Public ReadOnly Property XSLTransform() As Xml.Xsl.XslCompiledTransform
+        Get
+            If m_xsltrans Is Nothing Then
+                m_xsltrans = New Xml.Xsl.XslCompiledTransform
+                m_xsltrans.Load(Xml.XmlReader.Create(GetType(Global.Library.LibraryFacade).Assembly.GetManifestResourceStream("Library.xsl")), New Xml.Xsl.XsltSettings(True, True), Nothing) ' Program.LibraryXSLTransform once Program is in the build.
+            End If
+            Return m_xsltrans
+        End Get
+    End Property
+
+    ''' <summary>A column of every row of a search result, joined by commas.</summary>
+    Public Function Column(ByVal search As Global.Library.ISearch, Optional ByVal strColumn As String = "ID") As String
+        Return String.Join(",", Enumerable.Range(0, search.RowsCount).Select(Function(i) search.ItemGet(i, strColumn).ToString()))
+    End Function
+
     ''' <summary>A fresh copy of a shipped data file, for a test that changes it.</summary>
     Public Function CopyOfData(ByVal strName As String) As String
         Prepare()
