@@ -6,7 +6,7 @@ Imports Library
 ''' </summary>
 Public Class LibraryCoreAnalyzerTests
     Private Shared Function Analyzers(ByVal nBookID As Integer, ByVal nParagraphID As Integer, ByRef doc As Document) As IAnalyzer()
-        doc = TestEnv.Library.CreateDocument(nBookID, TestEnv.XSLTransform)
+        doc = TestEnv.Library.CreateDocument(nBookID, LibraryApp.Program.LibraryXSLTransform)
         Assert.True(doc.LoadParagraph(nParagraphID))
         Return doc.Analyze()
     End Function

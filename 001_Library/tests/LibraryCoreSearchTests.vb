@@ -42,7 +42,7 @@ Public Class LibraryCoreSearchTests
         Assert.Equal("قال المصنف: قولهم العلم في الصغر كالنقش على الحجر وقولهم خير الأمور أوسطها كلمتان مشهورتان", search.GetTextDataBrief(1))
 
         ' frmChildBook.LoadBySearch: the document highlights the words in the texts that hold them.
-        Dim doc As Document = TestEnv.Library.CreateDocument(search.GetBookID(0), TestEnv.XSLTransform)
+        Dim doc As Document = TestEnv.Library.CreateDocument(search.GetBookID(0), LibraryApp.Program.LibraryXSLTransform)
         doc.Search = search
         Assert.True(doc.LoadParagraph(search.GetParagraphID(0)))
         Assert.Contains("كالنقش على <Highlight>الحجر</Highlight></Famous>", doc.GetTextXML())
@@ -74,7 +74,7 @@ Public Class LibraryCoreSearchTests
         result = search(tree.Nodes(0), New Integer() {})
         Assert.Equal("102,401,103,201", TestEnv.Column(result, "ParagraphID"))
         result.Position = 3
-        Dim doc As Document = TestEnv.Library.CreateDocument(result.GetBookID(3), TestEnv.XSLTransform)
+        Dim doc As Document = TestEnv.Library.CreateDocument(result.GetBookID(3), LibraryApp.Program.LibraryXSLTransform)
         doc.Search = result
         Assert.True(doc.LoadParagraph(result.GetParagraphID(3)))
         Dim strXML As String = doc.GetTextXML()

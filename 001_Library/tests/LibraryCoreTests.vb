@@ -84,7 +84,7 @@ Public Class LibraryCoreTests
 
     <Fact>
     Public Sub DocumentReadsParagraphsAndStopsAtTheEnds()
-        Dim doc As Document = TestEnv.Library.CreateDocument(1, TestEnv.XSLTransform)
+        Dim doc As Document = TestEnv.Library.CreateDocument(1, LibraryApp.Program.LibraryXSLTransform)
         Assert.Equal(-1, doc.ID)
         Assert.False(doc.LoadNext())
         Assert.False(doc.LoadPrevious())
@@ -134,7 +134,7 @@ Public Class LibraryCoreTests
 
     <Fact>
     Public Sub DocumentInPageModeReadsWholePages()
-        Dim doc As Document = TestEnv.Library.CreateDocument(1, TestEnv.XSLTransform)
+        Dim doc As Document = TestEnv.Library.CreateDocument(1, LibraryApp.Program.LibraryXSLTransform)
         ' No mode change while nothing is loaded.
         doc.Mode = Document.Modes.Page
         Assert.Equal(Document.Modes.Paragraph, doc.Mode)

@@ -13,6 +13,12 @@ Friend Module TestEnv
         m_bPrepared = True
     End Sub
 
+    ''' <summary>Copies the shipped data again, for a test that starts the program afresh.</summary>
+    Public Sub Reset()
+        m_bPrepared = False
+        Prepare()
+    End Sub
+
     Private Sub CopyFolder(ByVal strFrom As String, ByVal strTo As String)
         Directory.CreateDirectory(strTo)
         For Each strFile As String In Directory.GetFiles(strFrom)
@@ -24,27 +30,15 @@ Friend Module TestEnv
     End Sub
 
     Private m_library As Global.Library.LibraryFacade
-    Private m_xsltrans As Xml.Xsl.XslCompiledTransform
 
     ''' <summary>The library as Program.Main creates it once the licence check has passed.</summary>
     Public ReadOnly Property Library() As Global.Library.LibraryFacade
         Get
             If m_library Is Nothing Then
                 Prepare()
-                m_library = New Global.Library.LibraryFacade(GetType(Global.Library.LibraryFacade).Assembly.GetManifestResourceStream("ConfigFile.xml")) ' Program.ConfigurationFileStream once Program is in the build.
+                m_library = New Global.Library.LibraryFacade(LibraryApp.Program.ConfigurationFileStream())
             End If
             Return m_library
-        End Get
-    End Property
-
-    ''' <summary>The embedded Library.xsl, loaded as Program.LibraryXSLTransform loads it.</summary>
-    Public ReadOnly Property XSLTransform() As Xml.Xsl.XslCompiledTransform
-        Get
-            If m_xsltrans Is Nothing Then
-                m_xsltrans = New Xml.Xsl.XslCompiledTransform
-                m_xsltrans.Load(Xml.XmlReader.Create(GetType(Global.Library.LibraryFacade).Assembly.GetManifestResourceStream("Library.xsl")), New Xml.Xsl.XsltSettings(True, True), Nothing) ' Program.LibraryXSLTransform once Program is in the build.
-            End If
-            Return m_xsltrans
         End Get
     End Property
 

@@ -173,8 +173,8 @@ Namespace XtremeDockingPane
         ''' nothing.
         ''' </summary>
         Public Sub LoadBitmap(ByVal path As String, ByVal ids As Integer(), ByVal state As XTPImageState)
-            Dim strFile As String = path
-            If Not IO.File.Exists(strFile) Then strFile = path.Replace("\"c, "/"c)
+            ' GDI+ reads the file itself, so the backslashes are made this system's separators.
+            Dim strFile As String = path.Replace("\"c, IO.Path.DirectorySeparatorChar)
             If Not IO.File.Exists(strFile) Then Return
             Using strip As Image = Image.FromFile(strFile)
                 Dim nSize As Integer = strip.Height
