@@ -15,3 +15,23 @@ Public Class MainWindowTests
         End Try
     End Sub
 End Class
+
+Public Class BooksWindowTests
+    <Fact>
+    Public Sub OpensTheChosenBookAtItsFirstParagraph()
+        Dim frm As LibraryApp.frmMain = Ui.StartMainWindow()
+        Try
+            TestEnv.WithDialogs(Sub() Ui.Click(frm, 10201),
+                                Sub(dlg)
+                                    Application.DoEvents()
+                                    CType(dlg.Controls.Find("btnDisplay", True)(0), Button).PerformClick()
+                                End Sub)
+            Assert.Single(frm.MdiChildren)
+            Dim wb As WebBrowser = Ui.Find(Of WebBrowser)(frm.MdiChildren(0), "wbContent")
+            Assert.Equal("جامع الآداب", frm.MdiChildren(0).Text)
+            Assert.Contains("هذا كتاب جمعنا فيه أحاديث في العلم", wb.Document.Body.InnerText)
+        Finally
+            frm.Close()
+        End Try
+    End Sub
+End Class
