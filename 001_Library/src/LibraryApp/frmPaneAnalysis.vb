@@ -100,6 +100,9 @@ Public Class frmPaneAnalysis
          tabAnalysis.BringToFront()
 
          '' initialize the anlyzers
+         ' Mono's TabControl selects the first page as it is added, before its analyzer's handler
+         ' is attached; the guard leaves the selection to the lines after the loop.
+         m_bIsTabClearing = True
          For i As Integer = 0 To m_aAnalyzers.Length - 1
             ' Each analyzer adds exactly one tab page, in array order, so a tab's index is also
             ' its analyzer's index in m_aAnalyzers. Every handler that indexes m_aAnalyzers by
@@ -143,6 +146,7 @@ Public Class frmPaneAnalysis
                   AddHandler m_aAnalyzers(i).Item_PositionChanged, AddressOf HadithSharkh_PositionChanged
             End Select
          Next
+         m_bIsTabClearing = False
 
          '' initialize the active tab page
          If m_aAnalyzers.Length Then
