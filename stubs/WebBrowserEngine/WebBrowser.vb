@@ -133,7 +133,13 @@ Namespace Mono.WebKit
             If m_doc IsNot Nothing Then Go(m_doc.Url)
         End Sub
 
+        ' Mono's control asks for a reload "if expired" (None) whenever it is enabled or disabled, e.g.
+        ' while a modal dialog is open; a loaded page never expires here, so it is kept as it stands.
         Public Sub Reload(ByVal option1 As ReloadOption) Implements INavigation.Reload
+            If option1 = ReloadOption.None Then
+                KeepDocument(Nothing, Nothing)
+                Return
+            End If
             Reload()
         End Sub
 
