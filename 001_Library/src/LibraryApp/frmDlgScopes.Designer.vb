@@ -253,7 +253,7 @@ Partial Class frmDlgScopes
 
     End Sub
     Private dgvScopes As System.Windows.Forms.DataGridView
-    Private dgvScopeDetails As System.Windows.Forms.DataGridView
+    Private WithEvents dgvScopeDetails As System.Windows.Forms.DataGridView
     Private dgvcScopesID As System.Windows.Forms.DataGridViewTextBoxColumn
     Private dgvcScopesName As System.Windows.Forms.DataGridViewTextBoxColumn
     Private dgvcScopesIsFixed As System.Windows.Forms.DataGridViewCheckBoxColumn
