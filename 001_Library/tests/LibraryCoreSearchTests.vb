@@ -78,7 +78,7 @@ Public Class LibraryCoreSearchTests
         doc.Search = result
         Assert.True(doc.LoadParagraph(result.GetParagraphID(3)))
         Dim strXML As String = doc.GetTextXML()
-        Assert.Contains("<رأس><Highlight>كتاب</Highlight> <Highlight>العلم</Highlight></رأس>", strXML)
+        Assert.Contains("<رأس><Highlight>كتاب العلم</Highlight></رأس>", strXML)
         Assert.Contains("طلب العلم والرحلة", strXML)
     End Sub
 

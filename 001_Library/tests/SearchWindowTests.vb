@@ -206,7 +206,7 @@ Public Class SearchSubjectsWindowTests
             Assert.Equal(New String() {Book1, Book2, Book4}, ResultBooks(child))
             ' The passage opens at its heading, the subject's words highlighted.
             Assert.StartsWith("باب الرفق عن عائشة", Body(child).InnerText)
-            Assert.Contains(Hit & "الرفق</span>", Body(child).InnerHtml)
+            Assert.Contains(Hit & "باب الرفق</span>", Body(child).InnerHtml)
         Finally
             frm.Close()
         End Try

@@ -49,9 +49,8 @@ Friend Module TestEnv
 
     ''' <summary>A fresh copy of a shipped data file, for a test that changes it.</summary>
     Public Function CopyOfData(ByVal strName As String) As String
-        Prepare()
         Dim strCopy As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & "-" & strName)
-        File.Copy(Path.Combine(Application.StartupPath, "Data", strName), strCopy)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", strName), strCopy)
         Return strCopy
     End Function
 

@@ -83,6 +83,9 @@ Namespace EngineShellComLib
                             Return strOpenTag & m.Value & strCloseTag
                         End Function)
                     If bIsHit Then
+                        ' Matched words next to each other share one wrapper, so the space between them
+                        ' is not left as a text node of white space alone.
+                        strXml = Regex.Replace(strXml, Regex.Escape(strCloseTag) & "(\s+)" & Regex.Escape(strOpenTag), "$1")
                         Dim fragment As XmlDocumentFragment = doc.CreateDocumentFragment()
                         fragment.InnerXml = strXml
                         node.ParentNode.ReplaceChild(fragment, node)

@@ -83,6 +83,18 @@ Public NotInheritable Class Functions
     End Function
 
     ''' <summary>
+    ''' Mono's combo column shows a cell's value itself; this gives the text of the column's
+    ''' DisplayMember for it from the column's DataTable, e.g. the book's name for its ID.
+    ''' </summary>
+    Public Shared Sub ComboColumnCellFormatting(ByVal column As DataGridViewComboBoxColumn, ByVal e As DataGridViewCellFormattingEventArgs)
+        If e.ColumnIndex <> column.Index OrElse e.Value Is Nothing OrElse IsDBNull(e.Value) Then Return
+        Dim rows() As DataRow = CType(column.DataSource, DataTable).Select(column.ValueMember & " = " & CInt(e.Value))
+        If rows.Length = 0 Then Return
+        e.Value = rows(0)(column.DisplayMember).ToString()
+        e.FormattingApplied = True
+    End Sub
+
+    ''' <summary>
     ''' Replaces one property in the body's style attribute, keeping the others, e.g.
     ''' "font-family:'A'; font-size:14pt" with font-size 16pt gives "font-family:'A'; font-size:16pt".
     ''' </summary>

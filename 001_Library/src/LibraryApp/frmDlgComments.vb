@@ -127,6 +127,10 @@ Public Class frmDlgComments
         ' Disable update button
         btnUpdate.Enabled = False
     End Sub
+    Private Sub dgvComments_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgvComments.CellFormatting
+        ' The book's name in the book column, which BookName reads.
+        General.Functions.ComboColumnCellFormatting(dgvcCommentsBookID, e)
+    End Sub
     Private Sub txtSearch_KeyUp(ByVal sender As Object, _
                                 ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSearch.KeyUp
         If e.KeyCode = Keys.Enter Then

@@ -78,12 +78,7 @@ Public Class frmDlgScopes
     End Sub
 
     Private Sub dgvScopeDetails_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgvScopeDetails.CellFormatting
-        ' Mono's combo column shows the value itself, so the book's name is looked up here.
-        If e.ColumnIndex <> dgvcScopeDetailsBookID.Index OrElse e.Value Is Nothing OrElse IsDBNull(e.Value) Then Return
-        Dim rows() As DataRow = CType(dgvcScopeDetailsBookID.DataSource, DataTable).Select(dgvcScopeDetailsBookID.ValueMember & " = " & CInt(e.Value))
-        If rows.Length = 0 Then Return
-        e.Value = rows(0)(dgvcScopeDetailsBookID.DisplayMember).ToString()
-        e.FormattingApplied = True
+        General.Functions.ComboColumnCellFormatting(dgvcScopeDetailsBookID, e)
     End Sub
 
 #Region "#Scopes Operations#"

@@ -248,7 +248,7 @@ Partial Class frmPaneFavorites
 
     End Sub
     Private dgvFavorites As System.Windows.Forms.DataGridView
-    Private dgvFavoriteDetails As System.Windows.Forms.DataGridView
+    Private WithEvents dgvFavoriteDetails As System.Windows.Forms.DataGridView
     Private dgvcFavoritesID As System.Windows.Forms.DataGridViewTextBoxColumn
     Private dgvcFavoritesName As System.Windows.Forms.DataGridViewTextBoxColumn
     Private dgvcFavoritesIsFixed As System.Windows.Forms.DataGridViewCheckBoxColumn

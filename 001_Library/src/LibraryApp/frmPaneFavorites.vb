@@ -129,6 +129,10 @@ Public Class frmPaneFavorites
 
 #End Region
 
+    Private Sub dgvFavoriteDetails_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgvFavoriteDetails.CellFormatting
+        ' The book's name in the book column, which the window's title reads.
+        General.Functions.ComboColumnCellFormatting(dgvcFavoriteDetailsBookID, e)
+    End Sub
     Private Sub btnFavoriteDetailsDisplay_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnFavoriteDetailsDisplay.Click
         If m_bsFavoriteDetails.Position = -1 Then
             Return
