@@ -72,10 +72,6 @@ Public MustInherit Class ListsWindow
         Return IO.Path.Combine(Application.StartupPath, "Data", strName)
     End Function
 
-    ''' <summary>The text the browser of a book window shows.</summary>
-    Protected Shared Function BodyText(ByVal child As Form) As String
-        Return Ui.Find(Of WebBrowser)(child, "wbContent").Document.Body.InnerText
-    End Function
 End Class
 
 Public Class ListsCommentsWindowTests
@@ -148,7 +144,7 @@ Public Class ListsCommentsWindowTests
             ' Opened at the comment's paragraph.
             Assert.Single(frm.MdiChildren)
             Assert.Equal("تفسير الآيات الميسر", frm.MdiChildren(0).Text)
-            Assert.Contains("سورة البقرة", BodyText(frm.MdiChildren(0)))
+            Assert.Contains("سورة البقرة", Ui.BodyText(frm.MdiChildren(0)))
         Finally
             frm.Close()
             TestEnv.Reset()
@@ -244,7 +240,7 @@ Public Class ListsFavoritesWindowTests
             Btn(fav, "btnFavoriteDetailsDisplay").PerformClick()
             Application.DoEvents()
             Assert.Equal("مختصر السنن", frm.MdiChildren(0).Text)
-            Assert.Contains("باب حفظ اللسان", BodyText(frm.MdiChildren(0)))
+            Assert.Contains("باب حفظ اللسان", Ui.BodyText(frm.MdiChildren(0)))
             Choose(entries, 0)
             Assert.Equal(New String() {"هل تريد حذف العنصر الحالي ؟"}, Run(Of Form)(Sub() Btn(fav, "btnFavoriteDetailsDelete").PerformClick()).ToArray())
             Application.DoEvents()

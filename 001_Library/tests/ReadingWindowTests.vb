@@ -6,7 +6,7 @@ Public Class ReadingBooksDialogTests
     Public Sub FiltersGroupsShowsDetailsAndOpensTheChosenBook()
         Dim frm As LibraryApp.frmMain = Ui.StartMainWindow()
         Try
-            ReadingBookWindowTests.InDialog(Sub() Ui.Click(frm, 10201),
+            Ui.InDialog(Sub() Ui.Click(frm, 10201),
                 Sub(dlg)
                     Dim rc As AxXtremeReportControl.AxReportControl = Ui.Find(Of AxXtremeReportControl.AxReportControl)(dlg, "rcBooks")
                     Dim lv As ListView = rc.Controls.OfType(Of ListView)().First()
@@ -49,7 +49,7 @@ Public Class ReadingBooksDialogTests
                 End Sub)
             Dim child As Form = frm.MdiChildren.Single()
             Assert.Equal("شرح جامع الآداب", child.Text)
-            Assert.Contains("قوله: يلتمس، أي يطلب", ReadingBookWindowTests.Body(child))
+            Assert.Contains("قوله: يلتمس، أي يطلب", Ui.BodyText(child))
         Finally
             frm.Close()
         End Try
@@ -67,27 +67,6 @@ Public Class ReadingBookWindowTests
         Return frm.MdiChildren.Single()
     End Function
 
-    ''' <summary>
-    ''' Runs action and works the dialog it opens; a failure inside the dialog closes it and is
-    ''' thrown once the action has returned.
-    ''' </summary>
-    Friend Shared Sub InDialog(ByVal action As Action, ByVal work As Action(Of Form))
-        Dim failure As Exception = Nothing
-        TestEnv.WithDialogs(action, Sub(dlg)
-                                        Try
-                                            Application.DoEvents()
-                                            work(dlg)
-                                        Catch ex As Exception
-                                            failure = ex
-                                            dlg.DialogResult = DialogResult.Cancel
-                                        End Try
-                                    End Sub)
-        If failure IsNot Nothing Then Throw New Exception("In the dialog", failure)
-    End Sub
-
-    Friend Shared Function Body(ByVal child As Form) As String
-        Return Ui.Find(Of WebBrowser)(child, "wbContent").Document.Body.InnerText
-    End Function
 
     Private Shared Function Item(ByVal child As Form, ByVal strName As String) As ToolStripItem
         Return Ui.Find(Of ToolStrip)(child, "tsParagraph").Items(strName)
@@ -112,19 +91,19 @@ Public Class ReadingBookWindowTests
         Dim frm As LibraryApp.frmMain = Ui.StartMainWindow()
         Try
             Dim child As Form = OpenFirstBook(frm)
-            Assert.Contains("هذا كتاب جمعنا فيه أحاديث في العلم", Body(child))
+            Assert.Contains("هذا كتاب جمعنا فيه أحاديث في العلم", Ui.BodyText(child))
             Assert.Equal(New String() {"هذه أول وثيقة لا يوجد سابق لها"}, Press(child, "tsbDocPrev").ToArray())
             ' The text stays in place while the message is shown and after it.
-            Assert.Contains("هذا كتاب جمعنا فيه", Body(child))
+            Assert.Contains("هذا كتاب جمعنا فيه", Ui.BodyText(child))
             Assert.Empty(Press(child, "tsbDocNext"))
-            Assert.Contains("باب فضل العلم", Body(child))
+            Assert.Contains("باب فضل العلم", Ui.BodyText(child))
             Assert.Empty(Press(child, "tsbDocPrev"))
-            Assert.Contains("هذا كتاب جمعنا فيه", Body(child))
+            Assert.Contains("هذا كتاب جمعنا فيه", Ui.BodyText(child))
 
             Assert.Empty(JumpTo(child, "2", "2"))
-            Assert.Contains("باب الصدق", Body(child))
+            Assert.Contains("باب الصدق", Ui.BodyText(child))
             Assert.Equal(New String() {"هذه آخر وثيقة لا يوجد تالي لها"}, Press(child, "tsbDocNext").ToArray())
-            Assert.Contains("باب الصدق", Body(child))
+            Assert.Contains("باب الصدق", Ui.BodyText(child))
         Finally
             frm.Close()
         End Try
@@ -140,13 +119,13 @@ Public Class ReadingBookWindowTests
             Assert.Equal(New String() {"معذرة، يجب إدخال رقم فى خانة الجزء"}, JumpTo(child, "أ", "1").ToArray())
             Assert.Equal(New String() {"معذرة، يجب إدخال رقم فى خانة الصفحة"}, JumpTo(child, "1", "").ToArray())
             Assert.Equal(New String() {"معذرة، لا يوجد جزء او صفحة بهذه الأرقام فى هذا الكتاب"}, JumpTo(child, "3", "1").ToArray())
-            Assert.Contains("هذا كتاب جمعنا فيه", Body(child))
+            Assert.Contains("هذا كتاب جمعنا فيه", Ui.BodyText(child))
 
             ' A page shows its first paragraph; a page inside a paragraph's span shows that paragraph.
             Assert.Empty(JumpTo(child, "1", "3"))
-            Assert.Contains("فصل في النية", Body(child))
+            Assert.Contains("فصل في النية", Ui.BodyText(child))
             Assert.Empty(JumpTo(child, "1", "4"))
-            Assert.Contains("فصل في الذكر", Body(child))
+            Assert.Contains("فصل في الذكر", Ui.BodyText(child))
             Assert.Equal("3", Item(child, "tstbPage").Text)
         Finally
             frm.Close()
@@ -159,18 +138,18 @@ Public Class ReadingBookWindowTests
         Try
             Dim child As Form = OpenFirstBook(frm)
             Press(child, "tsbDocNext")
-            Assert.Contains("مَنْ سَلَكَ طَرِيقًا", Body(child))
+            Assert.Contains("مَنْ سَلَكَ طَرِيقًا", Ui.BodyText(child))
             Press(child, "tsbDocShowHideDiac")
-            Assert.Contains("من سلك طريقا", Body(child))
+            Assert.Contains("من سلك طريقا", Ui.BodyText(child))
             ' It stays off for the next paragraph, and comes back when the button is clicked again.
             Press(child, "tsbDocNext")
-            Assert.Contains("طلب العلم فريضة على كل مسلم", Body(child))
+            Assert.Contains("طلب العلم فريضة على كل مسلم", Ui.BodyText(child))
             Press(child, "tsbDocShowHideDiac")
-            Assert.Contains("طَلَبُ الْعِلْمِ فَرِيضَةٌ", Body(child))
+            Assert.Contains("طَلَبُ الْعِلْمِ فَرِيضَةٌ", Ui.BodyText(child))
 
             Clipboard.Clear()
             Press(child, "tsbDocCopy")
-            Assert.Equal(Body(child), Clipboard.GetText())
+            Assert.Equal(Ui.BodyText(child), Clipboard.GetText())
         Finally
             frm.Close()
         End Try
@@ -193,7 +172,7 @@ Public Class ReadingBookWindowTests
             Assert.Equal(New String() {"باب الرفق", "باب الكلمة الطيبة", "باب الصدق"}, tree.Nodes(1).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
             tree.SelectedNode = tree.Nodes(1).Nodes(1)
             Application.DoEvents()
-            Assert.Contains("باب الكلمة الطيبة", Body(child))
+            Assert.Contains("باب الكلمة الطيبة", Ui.BodyText(child))
             Assert.Equal("2", Item(child, "tstbPart").Text)
         Finally
             frm.Close()
@@ -239,7 +218,7 @@ Public Class ReadingBookWindowTests
             Dim child As Form = OpenFirstBook(frm)
             Press(child, "tsbDocNext")
             Press(child, "tsbDocNext")
-            InDialog(Sub() Item(child, "tsbFavoritesAdd").PerformClick(),
+            Ui.InDialog(Sub() Item(child, "tsbFavoritesAdd").PerformClick(),
                                 Sub(dlg)
                                     Dim lst As ListBox = Ui.Find(Of ListBox)(dlg, "lstFavorites")
                                     Assert.Equal("عام", lst.GetItemText(lst.Items(0)))

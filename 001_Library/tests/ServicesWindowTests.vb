@@ -5,27 +5,10 @@ Imports System.IO
 ''' each started from the main window as a click starts it.
 ''' </summary>
 Public Class ServicesPaneTests
-    ''' <summary>
-    ''' Runs action and works the dialog it opens; a failure inside the dialog closes it and is
-    ''' thrown once the action has returned.
-    ''' </summary>
-    Friend Shared Sub InDialog(ByVal action As Action, ByVal work As Action(Of Form))
-        Dim failure As Exception = Nothing
-        TestEnv.WithDialogs(action, Sub(dlg)
-                                        Try
-                                            Application.DoEvents()
-                                            work(dlg)
-                                        Catch ex As Exception
-                                            failure = ex
-                                            dlg.DialogResult = DialogResult.Cancel
-                                        End Try
-                                    End Sub)
-        If failure IsNot Nothing Then Throw New Exception("In the dialog", failure)
-    End Sub
 
     ''' <summary>Opens a book of the books dialog (its row in display order), as a user does.</summary>
     Friend Shared Function OpenBook(ByVal frm As LibraryApp.frmMain, Optional ByVal nRow As Integer = 0) As Form
-        InDialog(Sub() Ui.Click(frm, 10201),
+        Ui.InDialog(Sub() Ui.Click(frm, 10201),
                  Sub(dlg)
                      Ui.Find(Of AxXtremeReportControl.AxReportControl)(dlg, "rcBooks").Rows.Row(nRow).Selected = True
                      Application.DoEvents()
@@ -34,9 +17,6 @@ Public Class ServicesPaneTests
         Return frm.ActiveMdiChild
     End Function
 
-    Friend Shared Function Body(ByVal parent As Control, Optional ByVal strName As String = "wbContent") As String
-        Return Ui.Find(Of WebBrowser)(parent, strName).Document.Body.InnerText
-    End Function
 
     ''' <summary>Clicks a button of the book window's toolbar.</summary>
     Private Shared Sub Tool(ByVal book As Form, ByVal strName As String)
@@ -58,7 +38,7 @@ Public Class ServicesPaneTests
         Try
             Dim book As Form = OpenBook(frm)
             Tool(book, "tsbDocNext")
-            Assert.Contains("باب فضل العلم", Body(book))
+            Assert.Contains("باب فضل العلم", Ui.BodyText(book))
             Tool(book, "tsbDocShowHideAnalysis")
             Dim pane As Form = Ui.Find(Of Form)(book, "frmPaneAnalysis")
             Dim tabs As TabControl = Ui.Find(Of TabControl)(pane, "tabAnalysis")
@@ -69,23 +49,23 @@ Public Class ServicesPaneTests
             ' Rare words: the tab shows the first word's entry and the text links each rare word.
             tabs.SelectedTab = tabs.TabPages("tpGhareeb")
             Application.DoEvents()
-            Assert.Contains("سلك، أي دخل ومشى", Body(pane, "wbGhareeb"))
+            Assert.Contains("سلك، أي دخل ومشى", Ui.BodyText(pane, "wbGhareeb"))
             Dim wb As WebBrowser = Ui.Find(Of WebBrowser)(book, "wbContent")
             Assert.Equal(2, wb.Document.GetElementsByTagName("a").Count)
             wb.Document.GetElementsByTagName("a")(1).RaiseEvent("onclick")
             Application.DoEvents()
-            Assert.Contains("يلتمس، أي يطلب", Body(pane, "wbGhareeb"))
+            Assert.Contains("يلتمس، أي يطلب", Ui.BodyText(pane, "wbGhareeb"))
             Assert.Equal("يَلْتَمِسُ", wb.Document.GetElementsByTagName("a").Cast(Of HtmlElement)().Single(Function(a) a.GetAttribute("class") = "AnalyzerSelected").InnerText)
             Assert.False(Ui.Find(Of Button)(pane, "btnGhareebNext").Enabled)
             Press(pane, "btnGhareebPrev")
-            Assert.Contains("سلك، أي دخل ومشى", Body(pane, "wbGhareeb"))
+            Assert.Contains("سلك، أي دخل ومشى", Ui.BodyText(pane, "wbGhareeb"))
             Assert.False(Ui.Find(Of Button)(pane, "btnGhareebPrev").Enabled)
             Press(pane, "btnGhareebNext")
-            Assert.Contains("يلتمس، أي يطلب", Body(pane, "wbGhareeb"))
+            Assert.Contains("يلتمس، أي يطلب", Ui.BodyText(pane, "wbGhareeb"))
 
             ' Full screen shows the same entry; its close button closes it.
             Dim strShown As String = Nothing
-            InDialog(Sub() Press(pane, "btnGhareebFullScreen"),
+            Ui.InDialog(Sub() Press(pane, "btnGhareebFullScreen"),
                      Sub(dlg)
                          strShown = dlg.Text & "|" & Ui.Find(Of WebBrowser)(dlg, "wbContent").Document.Body.InnerHtml
                          Ui.Find(Of Button)(dlg, "btnClose").PerformClick()
@@ -97,12 +77,12 @@ Public Class ServicesPaneTests
             Assert.Equal(2, frm.MdiChildren.Length)
             Dim source As Form = frm.MdiChildren.Single(Function(f) f IsNot book)
             Assert.Equal("شرح جامع الآداب", source.Text)
-            Assert.Contains("قوله: يلتمس، أي يطلب", Body(source))
+            Assert.Contains("قوله: يلتمس، أي يطلب", Ui.BodyText(source))
 
             ' The first tab showed its first item (the tafseer of 39:9) when the pane opened.
             tabs.SelectedIndex = 0
             Application.DoEvents()
-            Assert.Contains("نفي للمساواة", Body(pane, "wbAyatTafseer"))
+            Assert.Contains("نفي للمساواة", Ui.BodyText(pane, "wbAyatTafseer"))
 
             ' Closing the pane takes the services' links out of the text.
             Tool(book, "tsbDocShowHideAnalysis")
@@ -122,7 +102,7 @@ Public Class ServicesSettingsTests
             Dim strShell As String = Path.Combine(Application.StartupPath, "Data", "Library.html")
             Dim strBefore As String = File.ReadAllText(strShell)
             ' Cancel keeps the page shell as it was.
-            ServicesPaneTests.InDialog(Sub() Ui.Click(frm, 10205),
+            Ui.InDialog(Sub() Ui.Click(frm, 10205),
                 Sub(dlg)
                     Ui.Find(Of ComboBox)(dlg, "cmbFontSize").SelectedItem = "20"
                     Ui.Find(Of Button)(dlg, "btnCancel").PerformClick()
@@ -131,7 +111,7 @@ Public Class ServicesSettingsTests
 
             Dim strFont As String = Nothing
             Dim strSize As String = Nothing
-            ServicesPaneTests.InDialog(Sub() Ui.Click(frm, 10205),
+            Ui.InDialog(Sub() Ui.Click(frm, 10205),
                 Sub(dlg)
                     strSize = Ui.Find(Of ComboBox)(dlg, "cmbFontSize").Text
                     Dim cmbFamily As ComboBox = Ui.Find(Of ComboBox)(dlg, "cmbFontsFamily")
@@ -211,7 +191,7 @@ Public Class ServicesWindowsTests
         Try
             Dim strAbout As String = Nothing
             Dim about As Form = Nothing
-            ServicesPaneTests.InDialog(Sub() Ui.Click(frm, 10602),
+            Ui.InDialog(Sub() Ui.Click(frm, 10602),
                 Sub(dlg)
                     about = dlg
                     strAbout = dlg.Text & "|" & Ui.Find(Of Label)(dlg, "lblTitle").Text

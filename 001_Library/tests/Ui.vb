@@ -53,4 +53,27 @@ Friend Module Ui
         Next
         Return Nothing
     End Function
+
+    ''' <summary>
+    ''' Runs action and works the dialog it opens; a failure inside the dialog closes it and is
+    ''' thrown once the action has returned.
+    ''' </summary>
+    Public Sub InDialog(ByVal action As Action, ByVal work As Action(Of Form))
+        Dim failure As Exception = Nothing
+        TestEnv.WithDialogs(action, Sub(dlg)
+                                        Try
+                                            Application.DoEvents()
+                                            work(dlg)
+                                        Catch ex As Exception
+                                            failure = ex
+                                            dlg.DialogResult = DialogResult.Cancel
+                                        End Try
+                                    End Sub)
+        If failure IsNot Nothing Then Throw New Exception("In the dialog", failure)
+    End Sub
+
+    ''' <summary>The text that a browser of a window shows (the book's text by default).</summary>
+    Public Function BodyText(ByVal parent As Control, Optional ByVal strName As String = "wbContent") As String
+        Return Find(Of WebBrowser)(parent, strName).Document.Body.InnerText
+    End Function
 End Module
