@@ -225,6 +225,7 @@ Public Class SearchIndicesWindowTests
         Try
             Dim counts As New List(Of String)
             Dim strTab As String = Nothing
+            Dim strCell As String = Nothing
             RunDialog(frm, nID,
                 Sub(dlg)
                     Dim dgv As DataGridView = Ui.Find(Of DataGridView)(dlg, "dgv" & strIndex)
@@ -239,10 +240,13 @@ Public Class SearchIndicesWindowTests
                     count()
                     Press(dlg, "btn" & strIndex & "Search")
                     dgv.CurrentCell = dgv.Rows(nRow).Cells(1)
+                    strCell = CStr(dgv.CurrentRow.Cells("dgvc" & strIndex & "Text").FormattedValue)
                     Application.DoEvents()
                     Press(dlg, "btnDisplay")
                 End Sub)
             Assert.Equal("tpIndices" & strIndex, strTab)
+            ' The grid shows the entry's text: the title ends with it.
+            Assert.Equal(strTitle.Substring(strTitle.IndexOf(": ") + 2), strCell)
             Assert.Equal(New String() {nCount & "/" & nCount, nFiltered & "/" & nFiltered, nCount & "/" & nCount}, counts.ToArray())
             Dim child As Form = frm.ActiveMdiChild
             Assert.Equal(strTitle, child.Text)

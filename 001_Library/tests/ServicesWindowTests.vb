@@ -46,6 +46,17 @@ Public Class ServicesPaneTests
             Assert.Equal(New String() {"الآيات", "التخريج", "الأعلام", "غريب الكلمات", "الموضوعات", "شرح الحديث"},
                          tabs.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text).ToArray())
 
+            ' The grids show their first row's cells: the tafseer's book, the takhreej's source and
+            ' the subject's title.
+            Dim cells As New List(Of String)
+            For Each strTab As String In New String() {"AyatTafseer", "HadithTakhreej", "Subjects"}
+                tabs.SelectedTab = tabs.TabPages("tp" & strTab)
+                Application.DoEvents()
+                Dim row As DataGridViewRow = Ui.Find(Of DataGridView)(pane, "dgv" & strTab).Rows(0)
+                cells.Add(String.Join("|", row.Cells.Cast(Of DataGridViewCell)().Where(Function(c) c.Visible).Select(Function(c) CStr(c.FormattedValue))))
+            Next
+            Assert.Equal(New String() {"تفسير الآيات الميسر", "جامع الآداب|كتاب العلم|2", "العلم"}, cells.ToArray())
+
             ' Rare words: the tab shows the first word's entry and the text links each rare word.
             tabs.SelectedTab = tabs.TabPages("tpGhareeb")
             Application.DoEvents()

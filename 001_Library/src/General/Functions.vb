@@ -95,6 +95,23 @@ Public NotInheritable Class Functions
     End Sub
 
     ''' <summary>
+    ''' Mono's DataGridView maps its columns' DataPropertyName to the data only when its DataSource
+    ''' is set, not when its BindingSource gets a table later, so each grid in the container whose
+    ''' first column is not bound yet is bound again. The current row stays.
+    ''' </summary>
+    Public Shared Sub DataGridViewsBindColumns(ByVal container As Control)
+        For Each ctl As Control In container.Controls
+            Dim dgv As DataGridView = TryCast(ctl, DataGridView)
+            If dgv IsNot Nothing AndAlso dgv.DataSource IsNot Nothing AndAlso dgv.ColumnCount <> 0 AndAlso Not dgv.Columns(0).IsDataBound Then
+                Dim oSource As Object = dgv.DataSource
+                dgv.DataSource = Nothing
+                dgv.DataSource = oSource
+            End If
+            DataGridViewsBindColumns(ctl)
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Replaces one property in the body's style attribute, keeping the others, e.g.
     ''' "font-family:'A'; font-size:14pt" with font-size 16pt gives "font-family:'A'; font-size:16pt".
     ''' </summary>

@@ -91,6 +91,8 @@ Public Class frmDlgIndices
             Case IndicesTypes.Men : Me.tabIndices.SelectedTab = tpIndicesMen : Me.lblMenCount.Text = CType(tpIndicesMen.Tag, IIndex).Load.ToString
             Case IndicesTypes.Women : Me.tabIndices.SelectedTab = tpIndicesWomen : Me.lblWomenCount.Text = CType(tpIndicesWomen.Tag, IIndex).Load.ToString
         End Select
+        ' The grids were bound before their index had columns.
+        General.Functions.DataGridViewsBindColumns(tabIndices)
         Cursor.Current = Cursors.Default
     End Sub
     Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
@@ -114,6 +116,7 @@ Public Class frmDlgIndices
         ElseIf tabIndices.SelectedTab Is tpIndicesWomen Then
             Me.lblWomenCount.Text = cIndex.Load.ToString
         End If
+        General.Functions.DataGridViewsBindColumns(tabIndices)
         Cursor.Current = Cursors.Default
     End Sub
 

@@ -173,6 +173,8 @@ Public Class frmPaneAnalysis
 
       ' The selected tab's index picks the analyzer, following the order set in Analyzers.
       m_aAnalyzers(tabAnalysis.SelectedIndex).ItemLoad(oItemID)
+      ' The grid was bound before the analyzer's first load gave its table columns.
+      General.Functions.DataGridViewsBindColumns(tabAnalysis.SelectedTab)
 
       Cursor.Current = Cursors.Default
 
