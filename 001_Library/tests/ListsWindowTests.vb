@@ -150,6 +150,45 @@ Public Class ListsCommentsWindowTests
             TestEnv.Reset()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub AFilterAfterAChangeActsOnTheCommentItShows()
+        Dim frm As LibraryApp.frmMain = Ui.StartMainWindow()
+        Try
+            Run(Of LibraryApp.frmDlgComments)(
+                Sub() Ui.Click(frm, 10202),
+                Sub(dlg)
+                    Dim grid As DataGridView = Ui.Find(Of DataGridView)(dlg, "dgvComments")
+                    Dim txtComment As TextBox = Ui.Find(Of TextBox)(dlg, "txtComment")
+                    ' The update writes the file before the filter.
+                    Choose(grid, 2)
+                    txtComment.Text = "تفسير معدل"
+                    Btn(dlg, "btnUpdate").PerformClick()
+                    dlg.txtSearch.Text = "الرفق"
+                    dlg.btnSearch.PerformClick()
+                    Application.DoEvents()
+                    Assert.Equal(New String() {"جامع الآداب"}, Shown(grid, "dgvcCommentsBookID"))
+                    Assert.Equal("يرجع إلى شرح الرفق في الجزء الثاني", txtComment.Text)
+                    txtComment.Text = "رفق معدل"
+                    Btn(dlg, "btnUpdate").PerformClick()
+                    Btn(dlg, "btnCancel").PerformClick()
+                End Sub)
+
+            Dim stored As New Library.Comments(DataFile("Comments.xml"))
+            Assert.Equal("حديث جامع في فضل طلب العلم", stored.GetComment(1, 2))
+            Assert.Equal("رفق معدل", stored.GetComment(1, 6))
+            ' Reopened, the dialog shows the filtered comment.
+            Run(Of LibraryApp.frmDlgComments)(
+                Sub() Ui.Click(frm, 10202),
+                Sub(dlg)
+                    Assert.Equal(New String() {"رفق معدل"}, Shown(Ui.Find(Of DataGridView)(dlg, "dgvComments"), "dgvcCommentsComment"))
+                    Btn(dlg, "btnCancel").PerformClick()
+                End Sub)
+        Finally
+            frm.Close()
+            TestEnv.Reset()
+        End Try
+    End Sub
 End Class
 
 Public Class ListsScopesWindowTests

@@ -73,7 +73,9 @@ Namespace Library
     End Sub
 
     Public Sub Save()
-      m_dt.WriteXml(m_strCommentsTablePath, XmlWriteMode.WriteSchema)
+      ' Mono's DataTable.WriteXml gives the table a new DefaultView, which the binding source and
+      ' the functions below would no longer share; a copy is written instead.
+      m_dt.Copy().WriteXml(m_strCommentsTablePath, XmlWriteMode.WriteSchema)
     End Sub
 
     Public Sub FilterByComment(ByVal strText As String)
