@@ -207,6 +207,15 @@ Public Class SearchSubjectsWindowTests
             ' The passage opens at its heading, the subject's words highlighted.
             Assert.StartsWith("باب الرفق عن عائشة", Body(child).InnerText)
             Assert.Contains(Hit & "باب الرفق</span>", Body(child).InnerHtml)
+            ' Each result opens with its own heading highlighted.
+            Dim dgv As DataGridView = Results(child)
+            Dim shown As New List(Of String)
+            For nRow As Integer = 1 To 2
+                dgv.CurrentCell = dgv.Rows(nRow).Cells(0)
+                Application.DoEvents()
+                shown.Add(String.Join("|", Body(child).Document.GetElementsByTagName("span").Cast(Of HtmlElement)().Where(Function(e) e.GetAttribute("className") = "Highlight" OrElse e.GetAttribute("class") = "Highlight").Select(Function(e) e.InnerText)))
+            Next
+            Assert.Equal(New String() {"كتاب الأدب", "شرح باب الرفق"}, shown.ToArray())
         Finally
             frm.Close()
         End Try

@@ -62,6 +62,8 @@ Public Class frmPaneSearch
 
     Private Sub OpenResult(ByVal nIndex As Integer)
         m_nOpenedIndex = nIndex
+        ' The search's Query, which the book highlights, is read at its Position.
+        m_search.Position = nIndex
         CType(m_frmParentCustom, frmChildBook).LoadByBookandParagraph(m_search.GetBookID(nIndex), m_search.GetParagraphID(nIndex))
     End Sub
 
