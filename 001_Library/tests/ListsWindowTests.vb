@@ -303,4 +303,29 @@ Public Class ListsFavoritesWindowTests
             TestEnv.Reset()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub AParagraphAlreadyInAListIsNotAddedAgain()
+        Dim frm As LibraryApp.frmMain = Ui.StartMainWindow()
+        Try
+            ' The pane shows a new list, not the list that holds book 1's paragraph 2.
+            Ui.Click(frm, 10204)
+            EnterName(Btn(Ui.Find(Of LibraryApp.frmPaneFavorites)(frm, "frmPaneFavorites"), "btnFavoritesAdd"), "", "قائمة الأدب")
+            Dim book As Form = ServicesPaneTests.OpenBook(frm)
+            Dim tools As ToolStrip = Ui.Find(Of ToolStrip)(book, "tsParagraph")
+            tools.Items("tsbDocNext").PerformClick()
+            Application.DoEvents()
+            Ui.InDialog(Sub() tools.Items("tsbFavoritesAdd").PerformClick(),
+                        Sub(dlg)
+                            Ui.Find(Of ListBox)(dlg, "lstFavorites").SelectedIndex = 0
+                            Ui.Find(Of Button)(dlg, "btnOk").PerformClick()
+                        End Sub)
+            Dim ds As New DataSet()
+            ds.ReadXml(DataFile("Favorites.xml"))
+            Assert.Equal(New Object() {"1,1,2", "1,2,5"}, ds.Tables("FavoritesDetails").Rows.Cast(Of DataRow)().Select(Function(r) r("ID")).ToArray())
+        Finally
+            frm.Close()
+            TestEnv.Reset()
+        End Try
+    End Sub
 End Class

@@ -243,10 +243,10 @@ Friend Class Favorites
 
     Public Sub FavoritesDetailsAdd(oFavoriteID As Object, oBookID As Object, oParagraphID As Object, oSection As Object, oParagraph As Object)
         ' Key example: list 3, book 12, paragraph 4501 gives "3,12,4501". A paragraph already in
-        ' the list returns without adding or saving.
+        ' the list returns without adding or saving. All the details are searched, not only the
+        ' list that the favourites pane shows.
         Dim oID As Object = oFavoriteID.ToString & "," & oBookID.ToString & "," & oParagraphID.ToString
-        Dim nPosition As Integer = m_bsFavoritesDetails.Find("ID", oID)
-        If nPosition <> -1 Then
+        If m_dtFavoritesDetails.Rows.Find(oID) IsNot Nothing Then
             Return
         End If
 
