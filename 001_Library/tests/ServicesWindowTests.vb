@@ -102,6 +102,31 @@ Public Class ServicesPaneTests
             frm.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub SaysSoWhenTheTextHasNoServices()
+        Dim frm As LibraryApp.frmMain = Ui.StartMainWindow()
+        Try
+            ' Paragraph 1 of مختصر السنن has no services. The label is shown on top: the screen
+            ' holds its colour at the pane's middle.
+            Dim book As Form = OpenBook(frm, 1)
+            Assert.Equal("مختصر السنن", book.Text)
+            Tool(book, "tsbDocShowHideAnalysis")
+            Dim pane As Form = Ui.Find(Of Form)(book, "frmPaneAnalysis")
+            Dim lbl As Label = Ui.Find(Of Label)(pane, "lblNoAnalysis")
+            Assert.Equal("لا توجد أي خدمات لهذا النص", lbl.Text)
+            lbl.BackColor = Drawing.Color.Red
+            Application.DoEvents()
+            Using bmp As New Drawing.Bitmap(1, 1)
+                Using g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp)
+                    g.CopyFromScreen(pane.PointToScreen(New Drawing.Point(pane.ClientSize.Width \ 2, pane.ClientSize.Height \ 2)), Drawing.Point.Empty, bmp.Size)
+                End Using
+                Assert.Equal(Drawing.Color.Red.ToArgb(), bmp.GetPixel(0, 0).ToArgb())
+            End Using
+        Finally
+            frm.Close()
+        End Try
+    End Sub
 End Class
 
 Public Class ServicesSettingsTests

@@ -505,6 +505,15 @@ Namespace AxXtremeDockingPane
             window.Dock = DockStyle.Fill
             pane.Page.Controls.Add(window)
             window.Visible = True
+            If TypeOf window Is Form Then
+                ' Mono makes a created form's window again when it is shown in its new parent, and
+                ' stacks the form's own children in the reverse of their order (a label brought to
+                ' the front before lies behind its sibling); bringing each to the front, the last
+                ' first, stacks them as Controls orders them again.
+                For Each child As Control In window.Controls.Cast(Of Control)().Reverse().ToList()
+                    child.BringToFront()
+                Next
+            End If
         End Sub
 
         ''' <summary>Raises ResizeEvent when the free part of the host has changed.</summary>
