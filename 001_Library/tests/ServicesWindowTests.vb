@@ -241,15 +241,14 @@ Public Class ServicesWindowsTests
     End Sub
 
     <Fact>
-    Public Sub HelpRunsAndTheProgramGoesOn()
+    Public Sub HelpNamesACompiledHelpFileInTheProgramsFolder()
         Dim frm As LibraryApp.frmMain = Ui.StartMainWindow()
         Try
-            ' Help.ShowHelp(Me, "Data\Help.chm", ...) is a stub that does nothing under Mono (and no
-            ' Help.chm ships): no window, no message, no error.
-            Dim nForms As Integer = Application.OpenForms.Count
+            ' Help.ShowHelp(Me, "Data\Help.chm", ...) does nothing under Mono, so no window shows the
+            ' file; the file that it names, in the program's folder, is a compiled help file.
             Assert.Empty(TestEnv.Messages(Sub() Ui.Click(frm, 10601)))
-            Assert.Equal(nForms, Application.OpenForms.Count)
-            Assert.True(frm.Visible)
+            Dim bytes() As Byte = File.ReadAllBytes(Path.Combine(Application.StartupPath, "Data\Help.chm"))
+            Assert.Equal("ITSF", Text.Encoding.ASCII.GetString(bytes, 0, 4))
         Finally
             frm.Close()
         End Try
