@@ -177,13 +177,23 @@ Public Class ListsCommentsWindowTests
             Dim stored As New Library.Comments(DataFile("Comments.xml"))
             Assert.Equal("حديث جامع في فضل طلب العلم", stored.GetComment(1, 2))
             Assert.Equal("رفق معدل", stored.GetComment(1, 6))
-            ' Reopened, the dialog shows the filtered comment.
-            Run(Of LibraryApp.frmDlgComments)(
+            ' Each new dialog opens with no message and starts unfiltered, even after one closed on a
+            ' filter that matches nothing.
+            Dim all As String() = {"حديث جامع في فضل طلب العلم", "رفق معدل", "تفسير معدل"}
+            Assert.Empty(Run(Of LibraryApp.frmDlgComments)(
                 Sub() Ui.Click(frm, 10202),
                 Sub(dlg)
-                    Assert.Equal(New String() {"رفق معدل"}, Shown(Ui.Find(Of DataGridView)(dlg, "dgvComments"), "dgvcCommentsComment"))
+                    Assert.Equal(all, Shown(Ui.Find(Of DataGridView)(dlg, "dgvComments"), "dgvcCommentsComment"))
+                    dlg.txtSearch.Text = "الصيام"
+                    dlg.btnSearch.PerformClick()
                     Btn(dlg, "btnCancel").PerformClick()
-                End Sub)
+                End Sub))
+            Assert.Empty(Run(Of LibraryApp.frmDlgComments)(
+                Sub() Ui.Click(frm, 10202),
+                Sub(dlg)
+                    Assert.Equal(all, Shown(Ui.Find(Of DataGridView)(dlg, "dgvComments"), "dgvcCommentsComment"))
+                    Btn(dlg, "btnCancel").PerformClick()
+                End Sub))
         Finally
             frm.Close()
             TestEnv.Reset()

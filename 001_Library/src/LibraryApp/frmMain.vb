@@ -291,6 +291,8 @@ Partial Public Class frmMain
 
             Case 10202 'View Comments
 
+                ' Each new dialog starts unfiltered, so the count below is of every comment.
+                Program.LibraryFacade.Comments.FilterByComment("")
                 ' Returns before opening the dialog when there are no user comments to list.
                 If Program.LibraryFacade.Comments.CommentsDataView.Count = 0 Then
                     MessageBox.Show("معذرة، لا توجد تعليقات للمستخدم حاليا", "التعليقات", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign)
