@@ -44,6 +44,8 @@ Public Class DalTests
         Assert.Equal(2, tbl.DefaultDataTable.Rows.Count)
         Assert.Same(tbl.DefaultDataTable, tbl.DefaultBindingSource.DataSource)
         Assert.Equal(2, tbl.DefaultBindingSource.Count)
+        ' With no key to merge over, the rows are read afresh.
+        Assert.Equal(2, tbl.Refresh(False))
         tbl.Clear()
         Assert.Equal(0, tbl.DefaultDataView.Count)
         Assert.Equal(1, tbl.Load("SELECT ID FROM Books WHERE ID = 3", False))
@@ -58,6 +60,22 @@ Public Class DalTests
         ' The key read with the schema makes Refresh merge the rows instead of adding them again.
         Assert.Equal(2, tbl.Refresh(True))
         Assert.Equal("اسم محفوظ", db.ExecuteScalar("SELECT BookName FROM Books WHERE ID = 1"))
+    End Sub
+
+    <Fact>
+    Public Sub ASaveThatConflictsWithAnotherUserLoadsTheRowsAgain()
+        Dim db As DAL.IDatabase = OpenDatabase(TestEnv.CopyOfData("Library.db"))
+        Dim tbl As DAL.ITable = db.LoadTable("SELECT ID, BookName FROM Books WHERE ID IN (1,2,3)", True)
+        ' Another user renames books 1 and 3 and deletes book 2; here 1 and 2 are renamed and 3 is deleted.
+        db.ExecuteNonQuery("UPDATE Books SET BookName = 'اسم آخر' WHERE ID IN (1,3)")
+        db.ExecuteNonQuery("DELETE FROM Books WHERE ID = 2")
+        tbl.DefaultDataTable.Rows.Find(1)("BookName") = "اسم هنا"
+        tbl.DefaultDataTable.Rows.Find(2)("BookName") = "اسم هنا"
+        tbl.DefaultDataTable.Rows.Find(3).Delete()
+        Dim texts As List(Of String) = TestEnv.Messages(Sub() tbl.Save())
+        Assert.Equal(3, texts.Count)
+        Assert.Equal(New String() {"1:اسم آخر", "3:اسم آخر"}, tbl.DefaultDataTable.Rows.Cast(Of DataRow)().Select(Function(r) r("ID").ToString() & ":" & r("BookName").ToString()).ToArray())
+        Assert.Null(tbl.DefaultDataTable.GetChanges())
     End Sub
 
     <Fact>

@@ -73,6 +73,9 @@ Implements ITable
     Public Function Refresh(ByVal bPreserveChanges As Boolean) As Integer Implements ITable.Refresh
         Dim dt As New System.Data.DataTable
         m_da.Fill(dt)
+        ' Without a primary key Merge can't match rows, so a table loaded as not updatable is
+        ' read afresh instead.
+        If m_dt.PrimaryKey.Length = 0 Then Clear()
         ' With bPreserveChanges True, local edits win over freshly read values.
         m_dt.Merge(dt, bPreserveChanges)
         Return m_dt.Rows.Count
@@ -115,6 +118,10 @@ Implements ITable
 
             strErr = "This row can not be updated, because it has been updated from another one" & vbCrLf & vbCrLf
 
+            ' A row deleted here is restored first, so its values can be read and it can be found
+            ' and loaded again below.
+            If e.Row.RowState = DataRowState.Deleted Then e.Row.RejectChanges()
+
             ' Shows the user's current values for the rejected row.
             For i = 0 To e.Row.ItemArray.GetLength(0) - 1
                 strErr = strErr & m_dt.Columns(i).ColumnName & ":" & e.Row.ItemArray(i).ToString & vbCrLf
@@ -125,7 +132,8 @@ Implements ITable
             MessageBox.Show(strErr)
 
             ' Skipping the row stops Update from throwing a concurrency exception, so the
-            ' remaining rows are still sent and this row is not counted in Save's result.
+            ' remaining rows are still sent. The adapter still counts this row in Save's result,
+            ' since it is unchanged or removed once it is loaded again below.
             e.Status = UpdateStatus.SkipCurrentRow
 
             '' this code here are the steps to follow, to know if the row
@@ -183,18 +191,22 @@ Implements ITable
             Next
 
             rs = cmd.ExecuteReader
-            rs.Read()
 
-            ' Reader columns follow m_dt column order because the SELECT lists them that way, so
-            ' index i matches on both sides.
-            For i = 0 To m_dt.Columns.Count - 1
-                If m_dt.Columns(i).ReadOnly = False Then
-                    dr.Item(m_dt.Columns(i).Ordinal) = rs.Item(i)
-                End If
-            Next
+            If rs.Read() Then
+                ' Reader columns follow m_dt column order because the SELECT lists them that way,
+                ' so index i matches on both sides.
+                For i = 0 To m_dt.Columns.Count - 1
+                    If m_dt.Columns(i).ReadOnly = False Then
+                        dr.Item(m_dt.Columns(i).Ordinal) = rs.Item(i)
+                    End If
+                Next
 
-            ' Marks the reloaded row unchanged so the next Save does not send it again.
-            dr.AcceptChanges()
+                ' Marks the reloaded row unchanged so the next Save does not send it again.
+                dr.AcceptChanges()
+            Else
+                ' The row was deleted from the database meanwhile, so loading it again drops it.
+                m_dt.Rows.Remove(dr)
+            End If
 
             rs.Close()
 
