@@ -135,11 +135,14 @@ Public Class LibraryCoreTests
     <Fact>
     Public Sub DocumentInPageModeReadsWholePages()
         Dim doc As Document = TestEnv.Library.CreateDocument(1, LibraryApp.Program.LibraryXSLTransform)
-        ' No mode change while nothing is loaded.
+        ' A mode set while nothing is loaded holds for the first load: page 3 of part 1 holds
+        ' paragraphs 4 and 5.
         doc.Mode = Document.Modes.Page
-        Assert.Equal(Document.Modes.Paragraph, doc.Mode)
+        Assert.True(doc.LoadPartPage(1, 3))
+        Assert.Equal(New Object() {4, 5}, New Object() {doc.ParagraphID, doc(1, "ParagraphID")})
+        doc.Mode = Document.Modes.Paragraph
         doc.LoadParagraph(5)
-        ' Changing the mode reloads the current place: page 3 of part 1 holds paragraphs 4 and 5.
+        ' Changing the mode reloads the current place.
         doc.Mode = Document.Modes.Page
         Assert.Equal(New Object() {4, 5}, New Object() {doc.ParagraphID, doc(1, "ParagraphID")})
         Dim strHTML As String = doc.GetTextHTML()

@@ -235,13 +235,18 @@ Public Class SearchIndicesWindowTests
             Dim counts As New List(Of String)
             Dim strTab As String = Nothing
             Dim strCell As String = Nothing
-            RunDialog(frm, nID,
+            Dim texts As List(Of String) = RunDialog(frm, nID,
                 Sub(dlg)
                     Dim dgv As DataGridView = Ui.Find(Of DataGridView)(dlg, "dgv" & strIndex)
                     Dim lbl As Label = Ui.Find(Of Label)(dlg, "lbl" & strIndex & "Count")
                     Dim count As Action = Sub() counts.Add(lbl.Text & "/" & dgv.Rows.Count)
                     strTab = Ui.Find(Of TabControl)(dlg, "tabIndices").SelectedTab.Name
                     count()
+                    ' A wildcard in the text matches only itself, so nothing is left to display.
+                    Ui.Find(Of TextBox)(dlg, "txt" & strIndex & "Search").Text = "ب*ن"
+                    Press(dlg, "btn" & strIndex & "Search")
+                    count()
+                    Press(dlg, "btnDisplay")
                     Ui.Find(Of TextBox)(dlg, "txt" & strIndex & "Search").Text = strFilter
                     Press(dlg, "btn" & strIndex & "Search")
                     count()
@@ -256,7 +261,8 @@ Public Class SearchIndicesWindowTests
             Assert.Equal("tpIndices" & strIndex, strTab)
             ' The grid shows the entry's text: the title ends with it.
             Assert.Equal(strTitle.Substring(strTitle.IndexOf(": ") + 2), strCell)
-            Assert.Equal(New String() {nCount & "/" & nCount, nFiltered & "/" & nFiltered, nCount & "/" & nCount}, counts.ToArray())
+            Assert.Equal(New String() {nCount & "/" & nCount, "0/0", nFiltered & "/" & nFiltered, nCount & "/" & nCount}, counts.ToArray())
+            Assert.Equal(New String() {"معذرة، لا توجد نتائج لهذا العنصر"}, texts.ToArray())
             Dim child As Form = frm.ActiveMdiChild
             Assert.Equal(strTitle, child.Text)
             Assert.Equal(strBooks.Split("|"c), ResultBooks(child))

@@ -40,6 +40,10 @@ Public Class StoredListsTests
         scopes.ScopesDetailsAdd(nID, 4)
 
         scopes = New Library.Scopes(strPath)
+        ' A wildcard in the text matches only itself.
+        scopes.ScopesFilterByName("مجال*التفسير")
+        Assert.Equal(0, scopes.ScopesBindingSource.Count)
+        scopes.ScopesFilterByName("")
         Dim nIndex As Integer = scopes.ScopesFindByID(nID)
         Assert.Equal("مجال التفسير", scopes.ScopesGetName(nIndex))
         scopes.ScopesBindingSource.Position = nIndex
@@ -80,5 +84,42 @@ Public Class StoredListsTests
         Assert.Equal(-1, favorites.FavoritesFindByID(nID))
         favorites.FavoritesDetailsFilterByFavoriteID(nID)
         Assert.Equal(0, favorites.FavoritesDetailsBindingSource.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AMissingFavoritesFileIsMadeWithTheGeneralList()
+        Dim strPath As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & "-Favorites.xml")
+        Dim favorites As New Library.Favorites(strPath)
+        Assert.Equal(0, favorites.FavoritesFindByID(1))
+        Assert.True(favorites.FavoritesGetIsFixed(0))
+        favorites.FavoritesDetailsFilterByFavoriteID(1)
+        favorites.FavoritesDetailsAdd(1, 1, 6, "باب الرفق", "نص")
+        Assert.Equal(1, favorites.FavoritesDetailsBindingSource.Count)
+
+        ' Made again over the file it read, it holds the general list alone.
+        favorites = New Library.Favorites(strPath)
+        favorites.Create()
+        favorites = New Library.Favorites(strPath)
+        Assert.Equal(1, favorites.FavoritesDataView.Count)
+        favorites.FavoritesDetailsFilterByFavoriteID(1)
+        Assert.Equal(0, favorites.FavoritesDetailsBindingSource.Count)
+    End Sub
+
+    <Fact>
+    Public Sub EachListReadFromANewPathReplacesTheOldRows()
+        Dim comments As New Library.Comments(TestEnv.CopyOfData("Comments.xml"))
+        comments.Add(2, 3, "نص الفقرة", "تعليق")
+        comments.CommentsTablePath = TestEnv.CopyOfData("Comments.xml")
+        Assert.Equal("", comments.GetComment(2, 3))
+
+        Dim scopes As New Library.Scopes(TestEnv.CopyOfData("Scopes.xml"))
+        Dim nScope As Integer = scopes.ScopesAdd("مجال")
+        scopes.ScopesTablePath = TestEnv.CopyOfData("Scopes.xml")
+        Assert.Equal(-1, scopes.ScopesFindByID(nScope))
+
+        Dim favorites As New Library.Favorites(TestEnv.CopyOfData("Favorites.xml"))
+        Dim nFavorite As Integer = favorites.FavoritesAdd("قائمة")
+        favorites.FavoritesTablePath = TestEnv.CopyOfData("Favorites.xml")
+        Assert.Equal(-1, favorites.FavoritesFindByID(nFavorite))
     End Sub
 End Class

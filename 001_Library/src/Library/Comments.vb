@@ -67,6 +67,8 @@ Namespace Library
       settings.DtdProcessing = DtdProcessing.Prohibit
       settings.XmlResolver = Nothing
       Using reader As XmlReader = XmlReader.Create(m_strCommentsTablePath, settings)
+        ' The file's rows take the place of an earlier file's.
+        m_dt.Clear()
         m_dt.ReadXml(reader)
       End Using
       m_bs.DataSource = m_dt
@@ -82,7 +84,8 @@ Namespace Library
       If strText.Length = 0 Then
         m_bs.Filter = ""
       Else
-        m_bs.Filter = "(Comment LIKE '%" + strText.Replace("'", "''") + "%')"
+        ' Wildcards and brackets are put in brackets, so they match as typed.
+        m_bs.Filter = "(Comment LIKE '%" + System.Text.RegularExpressions.Regex.Replace(strText, "[\[\]*%]", "[$0]").Replace("'", "''") + "%')"
       End If
     End Sub
 

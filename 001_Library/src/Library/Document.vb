@@ -259,10 +259,10 @@ Namespace Library
                 Return m_mode
             End Get
             Set(ByVal Value As Modes)
-                ' A mode change is ignored while nothing is loaded, and m_mode then keeps its old
-                ' value. Otherwise the current position, taken from row 0, is reloaded in the new
-                ' mode. The existence check is skipped because the IDs come from a row already
-                ' loaded.
+                ' While nothing is loaded the new mode is only kept, for the next load. Otherwise
+                ' the current position, taken from row 0, is reloaded in the new mode. The
+                ' existence check is skipped because the IDs come from a row already loaded.
+                If m_table.DefaultDataTable.Rows.Count = 0 Then m_mode = Value
                 If m_mode <> Value AndAlso m_table.DefaultDataTable.Rows.Count Then
                     m_mode = Value
 

@@ -40,6 +40,7 @@ Friend Class Favorites
 
     ''' <summary>
     ''' Load runs here, so the XML file at strFavoritesTablePath is read before any member is used.
+    ''' A file that does not exist yet is made by Create.
     ''' </summary>
     Public Sub New(strFavoritesTablePath As String)
         m_strFavoritesTablePath = strFavoritesTablePath
@@ -47,7 +48,7 @@ Friend Class Favorites
         m_bsFavorites = New BindingSource
         m_bsFavoritesDetails = New BindingSource
 
-        Load()
+        If IO.File.Exists(m_strFavoritesTablePath) Then Load() Else Create()
     End Sub
 
 #End Region
@@ -111,6 +112,8 @@ Friend Class Favorites
     ''' start at 1 and step by 1, so the general list gets ID 1.
     ''' </summary>
     Public Sub Create()
+        ' Tables read from an earlier file are dropped first.
+        m_ds.Tables.Clear()
 
         'Create m_dtFavorites data table
         m_dtFavorites = m_ds.Tables.Add("Favorites")
@@ -152,6 +155,10 @@ Friend Class Favorites
         row("IsFixed") = True
         m_dtFavorites.Rows.Add(row)
 
+        ' Bound as Load binds them, so the filters and finds work on the new tables.
+        m_bsFavorites.DataSource = m_dtFavorites
+        m_bsFavoritesDetails.DataSource = m_dtFavoritesDetails
+
         Save()
     End Sub
 
@@ -160,7 +167,8 @@ Friend Class Favorites
     ''' rows.
     ''' </summary>
     Public Sub Load()
-        'Load dataset
+        'Load dataset, in place of the rows of an earlier file
+        m_ds.Clear()
         m_ds.ReadXml(m_strFavoritesTablePath)
 
         'Get m_dtFavorites data table and bind it
@@ -225,12 +233,12 @@ Friend Class Favorites
     End Function
 
     Public Sub FavoritesFilterByName(strText As String)
-        ' Empty text shows every list. Otherwise quotes are doubled to keep the filter valid, e.g.
-        ' "it's" gives "(Name LIKE '%it''s%')".
+        ' Empty text shows every list. Otherwise wildcards and brackets are put in brackets and
+        ' quotes are doubled to keep the filter valid, e.g. "it's" gives "(Name LIKE '%it''s%')".
         If strText.Length = 0 Then
             m_bsFavorites.Filter = ""
         Else
-            m_bsFavorites.Filter = "(Name LIKE '%" & strText.Replace("'", "''") & "%')"
+            m_bsFavorites.Filter = "(Name LIKE '%" & System.Text.RegularExpressions.Regex.Replace(strText, "[\[\]*%]", "[$0]").Replace("'", "''") & "%')"
         End If
     End Sub
 

@@ -126,9 +126,9 @@ Friend Class IndexMen
 
     Public Function Filter(ByVal strText As String) As Integer Implements IIndex.Filter
 
-        ' Uses '*' wildcards and doubles quotes, e.g. "d'a" gives "Text LIKE '*d''a*'". Returns
-        ' the number of rows that match.
-        m_table.DefaultBindingSource().Filter = ColumnsIndexMen.Text.ToString() & " LIKE '*" & strText.Replace("'", "''") & "*'"
+        ' Uses '*' wildcards, puts wildcards and brackets of the text in brackets and doubles
+        ' quotes, e.g. "d'a" gives "Text LIKE '*d''a*'". Returns the number of rows that match.
+        m_table.DefaultBindingSource().Filter = ColumnsIndexMen.Text.ToString() & " LIKE '*" & System.Text.RegularExpressions.Regex.Replace(strText, "[\[\]*%]", "[$0]").Replace("'", "''") & "*'"
         Filter = m_table.DefaultBindingSource().Count
 
     End Function
@@ -203,6 +203,11 @@ Friend Class IndexMen
         Dim strCountQuery As String
         Dim i As Integer
         Dim engrec As EngineShellComLib.HECRecordset
+
+        ' No selected entry, as after a filter that matches nothing, gives no search.
+        If m_table.DefaultBindingSource().Position() = -1 Then
+            Return Nothing
+        End If
 
         ' The ID of the selected entry fills placeholder P1.
         strID = m_table.DefaultDataView().Item(m_table.DefaultBindingSource().Position()).Item(ColumnsIndexMen.ID.ToString()).ToString()

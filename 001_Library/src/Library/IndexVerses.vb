@@ -125,9 +125,9 @@ Friend Class IndexVerses
 
     Public Function Filter(ByVal strText As String) As Integer Implements IIndex.Filter
 
-        ' Uses '*' wildcards and doubles quotes, e.g. "d'a" gives "Text LIKE '*d''a*'". Returns
-        ' the number of rows that match.
-        m_table.DefaultBindingSource().Filter = ColumnsIndexVerses.Text.ToString() & " LIKE '*" & strText.Replace("'", "''") & "*'"
+        ' Uses '*' wildcards, puts wildcards and brackets of the text in brackets and doubles
+        ' quotes, e.g. "d'a" gives "Text LIKE '*d''a*'". Returns the number of rows that match.
+        m_table.DefaultBindingSource().Filter = ColumnsIndexVerses.Text.ToString() & " LIKE '*" & System.Text.RegularExpressions.Regex.Replace(strText, "[\[\]*%]", "[$0]").Replace("'", "''") & "*'"
         Filter = m_table.DefaultBindingSource().Count()
 
     End Function
@@ -204,6 +204,11 @@ Friend Class IndexVerses
         Dim strCountQuery As String
         Dim i As Integer
         Dim engrec As EngineShellComLib.HECRecordset
+
+        ' No selected verse, as after a filter that matches nothing, gives no search.
+        If m_table.DefaultBindingSource().Position() = -1 Then
+            Return Nothing
+        End If
 
         ' Sura number fills placeholder P1 and aya number fills P2 in both parts of the search
         ' template.

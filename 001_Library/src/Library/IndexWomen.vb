@@ -76,9 +76,10 @@ Friend Class IndexWomen
 		m_bIsLoaded = True
 	End Function
 	Public Function Filter(ByVal strText As String) As Integer Implements IIndex.Filter
-		' Quotes are doubled, and the text is wrapped in * wildcards, so it matches anywhere in
-		' the entry. The return value is the number of rows still visible after filtering.
-		m_table.DefaultBindingSource.Filter = ColumnsIndexWomen.Text.ToString + " LIKE '*" + Replace(strText, "'", "''") + "*'"
+		' Wildcards and brackets are put in brackets, quotes are doubled, and the text is wrapped
+		' in * wildcards, so it matches anywhere in the entry. The return value is the number of
+		' rows still visible after filtering.
+		m_table.DefaultBindingSource.Filter = ColumnsIndexWomen.Text.ToString + " LIKE '*" + Replace(System.Text.RegularExpressions.Regex.Replace(strText, "[\[\]*%]", "[$0]"), "'", "''") + "*'"
 		Return m_table.DefaultBindingSource.Count
 	End Function
 	Public Sub Clear() Implements IIndex.Clear
@@ -112,6 +113,8 @@ Friend Class IndexWomen
 		Return m_table.DefaultDataView.Item(m_table.DefaultBindingSource.Position).Item(strColumnName)
 	End Function
 	Public Function SelectedItemSearch(ByVal naBooksIDs() As Integer) As ISearch Implements IIndex.SelectedItemSearch
+		' No current item, as after a filter that matches nothing, gives no search.
+		If (m_table.DefaultBindingSource.Position = -1) Then Return Nothing
 		Dim cIndexIDNew As String = m_table.DefaultDataView.Item(m_table.DefaultBindingSource.Position).Item(ColumnsIndexWomen.ID.ToString).ToString
 		Dim engquery As HECRecordset = New HECRecordset
 		engquery.Attach(m_engtable)

@@ -135,6 +135,8 @@ Friend Class Scopes
     End Sub
 
     Public Sub Load()
+        ' The file's rows take the place of an earlier file's.
+        m_ds.Clear()
         m_ds.ReadXml(m_strScopesTablePath)
         m_dtScopes = m_ds.Tables("Scopes")
         ' Both binding sources work on each table's DefaultView, so their Position, Filter and
@@ -222,9 +224,9 @@ Friend Class Scopes
         If (strText.Length = 0) Then
             m_bsScopes.Filter = ""
         Else
-            ' Single quotes are doubled so the text stays one string literal. For example, "a'b"
-            ' gives (Name LIKE '%a''b%').
-            m_bsScopes.Filter = "(" & ColumnsScopes.Name.ToString() & " LIKE '%" & strText.Replace("'", "''") & "%')"
+            ' Wildcards and brackets are put in brackets, and single quotes are doubled so the
+            ' text stays one string literal. For example, "a'b" gives (Name LIKE '%a''b%').
+            m_bsScopes.Filter = "(" & ColumnsScopes.Name.ToString() & " LIKE '%" & System.Text.RegularExpressions.Regex.Replace(strText, "[\[\]*%]", "[$0]").Replace("'", "''") & "%')"
         End If
     End Sub
 
