@@ -63,9 +63,10 @@ Public Class LibraryCoreAnalyzerTests
 
         Dim famous As IAnalyzer = find(AnalyzersTypes.Famous)
         Assert.True(famous.ItemLoad(1))
-        Assert.Equal("404,206", Rows(famous, "ID"))
-        Assert.Contains("من كلام الحكماء", famous.ItemGet(0, "TextData").ToString())
-        Assert.Contains("كلمتان مشهورتان", famous.ItemGet(1, "TextData").ToString())
+        ' The rows come in the analyzer's order, by ID.
+        Assert.Equal("206,404", Rows(famous, "ID"))
+        Assert.Contains("كلمتان مشهورتان", famous.ItemGet(0, "TextData").ToString())
+        Assert.Contains("من كلام الحكماء", famous.ItemGet(1, "TextData").ToString())
 
         ' Takhreej: one query per book of its list, each row's text from its own book.
         Dim takhreej As IAnalyzer = find(AnalyzersTypes.HadithTakhreej)

@@ -25,8 +25,10 @@ Public Class LibraryCoreTests
 
         TestEnv.Library.BooksBindingSourceFilterCustom(books.BindingSource, "جامع")
         Assert.Equal(New Integer() {1, 4}, books.BindingSource.Cast(Of DataRowView)().Select(Function(r) CInt(r("ID"))).ToArray())
-        ' A quote stays inside the filter's literal.
+        ' A quote stays inside the filter's literal, and a wildcard matches only itself.
         TestEnv.Library.BooksBindingSourceFilterCustom(books.BindingSource, "جامع'")
+        Assert.Equal(0, books.BindingSource.Count)
+        TestEnv.Library.BooksBindingSourceFilterCustom(books.BindingSource, "جامع*الآداب")
         Assert.Equal(0, books.BindingSource.Count)
         TestEnv.Library.BooksBindingSourceFilterCustom(books.BindingSource, "")
         Assert.Equal(4, books.BindingSource.Count)

@@ -17,6 +17,7 @@ Namespace Library
         Protected m_strTable As String
         Protected m_strColumns As String
         Protected m_strCondition As String
+        Protected m_strOrder As String
         Protected m_lstItems As List(Of Object)
         Protected m_nSelectedItemIndex As Integer
         Protected m_bIsLoading As Boolean
@@ -46,6 +47,7 @@ Namespace Library
             m_strTable = strTable
             m_strColumns = strColumns
             m_strCondition = strCondition
+            m_strOrder = strOrder
             m_lstItems = New List(Of Object)
             m_nSelectedItemIndex = -1
             m_bIsLoading = False
@@ -183,7 +185,7 @@ Namespace Library
             End If
 
             Dim strSelect As String
-            strSelect = "SELECT " + m_strColumns + " FROM " + m_strTable + " WHERE " + m_strCondition.Replace("P1", m_lstItems(nIndex).ToString())
+            strSelect = "SELECT " + m_strColumns + " FROM " + m_strTable + " WHERE " + m_strCondition.Replace("P1", m_lstItems(nIndex).ToString()) + " ORDER BY " + m_strOrder
             ' Initialize member vars
             m_nSelectedItemIndex = nIndex
 

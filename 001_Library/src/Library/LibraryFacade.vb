@@ -92,9 +92,10 @@ Friend Class LibraryFacade
 	Public Sub BooksBindingSourceFilterCustom(ByVal bsBooks As BindingSource, ByVal strBookName As String)
 		Dim strFilter As String
 		strFilter = ""
-		' Quotes are doubled so the name stays inside the filter literal. An empty name gives an
-		' empty filter, which clears any filtering.
-		If strBookName.Length <> 0 Then strFilter += "(" + ColumnsBooks.BookName.ToString() + " LIKE '%" + strBookName.Replace("'", "''") + "%') AND "
+		' Wildcards and brackets are put in brackets and quotes are doubled, so the name matches as
+		' typed and stays inside the filter literal. An empty name gives an empty filter, which
+		' clears any filtering.
+		If strBookName.Length <> 0 Then strFilter += "(" + ColumnsBooks.BookName.ToString() + " LIKE '%" + System.Text.RegularExpressions.Regex.Replace(strBookName, "[\[\]*%]", "[$0]").Replace("'", "''") + "%') AND "
 		' Removes the last " AND ", which is five characters.
 		If (strFilter.Length <> 0) Then strFilter = strFilter.Remove(strFilter.Length - 5)
 		bsBooks.Filter = strFilter

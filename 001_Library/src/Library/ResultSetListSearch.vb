@@ -68,7 +68,8 @@ Public Class ResultSetListSearch
 		Return CInt(Fix(GetItem(nRowIndex, ColumnsDocsPages.BookID.ToString)))
 	End Function
 	Public Function GetBookName(ByVal nRowIndex As Integer) As String
-		Return GetItem(nRowIndex, ColumnsDocsPages.BookName.ToString).ToString
+		' A row past the end gives Nothing, which becomes an empty name.
+		Return Convert.ToString(GetItem(nRowIndex, ColumnsDocsPages.BookName.ToString))
 	End Function
 	Public Function GetParagraphID(ByVal nRowIndex As Integer) As Integer
 		Return CInt(Fix(GetItem(nRowIndex, ColumnsDocsPages.ParagraphID.ToString)))

@@ -41,6 +41,8 @@ NotInheritable Class Program
                 Dim Reader As System.Xml.XmlReader = System.Xml.XmlReader.Create(Stream)
                 ' Enables the document() function and embedded script in the stylesheet.
                 m_xsltransLibraryXSL.Load(Reader, New System.Xml.Xsl.XsltSettings(True, True), Nothing)
+                Reader.Close()
+                Stream.Close()
             End If
             Return m_xsltransLibraryXSL
         End Get

@@ -449,6 +449,7 @@ Public Class frmChildBook
                                                                    m_frmpneIndex.ParagraphID, m_frmpneIndex.IndexTreeItemText, _
                                                                    m_doc.ParagraphBrief)
         End If
+        dlg.Dispose()
     End Sub
 End Class
 End Namespace

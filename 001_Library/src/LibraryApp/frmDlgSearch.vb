@@ -141,6 +141,7 @@ Public Class frmDlgSearch
         ' Open scopes selection
         Dim dlgScopes As New frmDlgScopes()
         dlgScopes.ShowDialog()
+        dlgScopes.Dispose()
 
     End Sub
 

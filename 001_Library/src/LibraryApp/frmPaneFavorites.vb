@@ -37,7 +37,9 @@ Public Class frmPaneFavorites
         dgvcFavoritesName.DataPropertyName = Favorites.ColumnsFavorites.Name.ToString()
         dgvcFavoritesIsFixed.DataPropertyName = Favorites.ColumnsFavorites.IsFixed.ToString()
 
-        ' Set DataSource of Favorites grid control.
+        ' Set DataSource of Favorites grid control. The details source is taken first as well,
+        ' since the position handler reads it.
+        m_bsFavoriteDetails = Program.LibraryFacade.Favorites.FavoritesDetailsBindingSource
         m_bsFavorites = Program.LibraryFacade.Favorites.FavoritesBindingSource
         ' The handler is attached before the grid is bound, so position changes raised during
         ' binding also refresh the details.
@@ -57,7 +59,6 @@ Public Class frmPaneFavorites
         dgvcFavoriteDetailsParagraph.DataPropertyName = Favorites.ColumnsFavoritesDetails.Paragraph.ToString()
 
         ' Set DataSource of the detail level of Favorites grid control.
-        m_bsFavoriteDetails = Program.LibraryFacade.Favorites.FavoritesDetailsBindingSource
         dgvFavoriteDetails.DataSource = m_bsFavoriteDetails
 
         ' Called directly once so that the details filter and the button states match the starting
@@ -98,6 +99,7 @@ Public Class frmPaneFavorites
             m_bsFavorites.Position = Program.LibraryFacade.Favorites.FavoritesFindByID(id)
             Me.UpdateState()
         End If
+        frmDlg.Dispose()
     End Sub
 
     Private Sub btnFavoritesUpdate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnFavoritesUpdate.Click
@@ -114,6 +116,7 @@ Public Class frmPaneFavorites
             Program.LibraryFacade.Favorites.FavoritesUpdate(m_bsFavorites.Position, frmDlg.InputText)
             Me.UpdateState()
         End If
+        frmDlg.Dispose()
     End Sub
 
     Private Sub btnFavoritesDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnFavoritesDelete.Click
