@@ -117,7 +117,7 @@ namespace RestoreState
 		public Properties this[object o]
 		{
 			get { return EnsureExists(o); }
-			set { Properties ps = EnsureExists(o); ps = value; }
+			set { m_properties[o] = value; }
 		}
 
 		/// <summary>
@@ -321,7 +321,10 @@ namespace RestoreState
 					//Restore State
 					RegistryKey key = Registry.CurrentUser.OpenSubKey(path);
 					if( key != null)
+					{
 						LoadControlLocationAndState(key, p);
+						key.Close();
+					}
 				}
 
 				//Restore Control's font
@@ -329,7 +332,10 @@ namespace RestoreState
 				{
 					RegistryKey key = Registry.CurrentUser.OpenSubKey(path + @"\Font");
 					if( key != null)
+					{
 						LoadControlFont(key, p);
+						key.Close();
+					}
 				}
 
 				if( p.RestoreColumnsWidth)
@@ -341,6 +347,7 @@ namespace RestoreState
 							LoadListViewColumns(key, p);
 						else if( p.m_parent is DataGridView )
 							LoadDataGridViewColumns(key, p);
+						key.Close();
 					}
 				}
 
@@ -351,6 +358,7 @@ namespace RestoreState
 					{
 						if( p.m_parent is ComboBox )
 							LoadComboboxItemsHistory(key, p);
+						key.Close();
 					}
 				}
 			}
@@ -386,6 +394,7 @@ namespace RestoreState
 				{
 					RegistryKey fontKey = Registry.CurrentUser.CreateSubKey(path + @"\Font");
 					SaveControlFont(fontKey, p);
+					fontKey.Close();
 				}
 
 				//Save column widths
@@ -396,6 +405,7 @@ namespace RestoreState
 						SaveListViewColumns(chKey, p);
 					else if( p.m_parent is DataGridView )
 						SaveDataGridViewColumns(chKey, p);
+					chKey.Close();
 				}
 
 				//Save combobox history
@@ -404,7 +414,9 @@ namespace RestoreState
 					RegistryKey itemsKey = Registry.CurrentUser.CreateSubKey(path + @"\Items");
 					if( p.m_parent is ComboBox )
 						SaveComboboxItemsHistory(itemsKey, p);
+					itemsKey.Close();
 				}
+				key.Close();
 			}
 		}
 
