@@ -162,7 +162,7 @@ Public Class frmDlgIndices
     End Sub
 
     Private Sub btnScopes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnScopes.Click
-        Dim frm As New frmDlgScopes : frm.ShowDialog()
+        Dim frm As New frmDlgScopes : frm.ShowDialog() : frm.Dispose()
     End Sub
 
     ' Sub "btnDisplay_Click" displayes the selected index as a data grid in the main frame.
