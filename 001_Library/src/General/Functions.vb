@@ -5,7 +5,8 @@ Imports System.Xml.Xsl
 Namespace General
 ''' <summary>
 ''' Shared helpers of the program's windows: the keyboard layout, and the text shown in a
-''' WebBrowser, reached through its managed Document (HtmlDocument and HtmlElement).
+''' WebBrowser, reached through its managed Document (HtmlDocument and HtmlElement); also the
+''' typed text of the lists' filters.
 ''' </summary>
 Public NotInheritable Class Functions
 
@@ -132,6 +133,15 @@ Public NotInheritable Class Functions
 
         body.Style = String.Join("; ", parts.ToArray())
     End Sub
+
+    ''' <summary>
+    ''' Typed text as it goes inside the quoted pattern of a filter's LIKE: wildcards and brackets
+    ''' are put in brackets, so they match as typed, and quotes are doubled, e.g. "a*b's" gives
+    ''' "a[*]b''s".
+    ''' </summary>
+    Public Shared Function LikePatternText(ByVal strText As String) As String
+        Return System.Text.RegularExpressions.Regex.Replace(strText, "[\[\]*%]", "[$0]").Replace("'", "''")
+    End Function
 
 End Class
 End Namespace

@@ -85,7 +85,7 @@ Namespace Library
         m_bs.Filter = ""
       Else
         ' Wildcards and brackets are put in brackets, so they match as typed.
-        m_bs.Filter = "(Comment LIKE '%" + System.Text.RegularExpressions.Regex.Replace(strText, "[\[\]*%]", "[$0]").Replace("'", "''") + "%')"
+        m_bs.Filter = "(Comment LIKE '%" + General.Functions.LikePatternText(strText) + "%')"
       End If
     End Sub
 

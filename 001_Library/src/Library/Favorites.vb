@@ -238,7 +238,7 @@ Friend Class Favorites
         If strText.Length = 0 Then
             m_bsFavorites.Filter = ""
         Else
-            m_bsFavorites.Filter = "(Name LIKE '%" & System.Text.RegularExpressions.Regex.Replace(strText, "[\[\]*%]", "[$0]").Replace("'", "''") & "%')"
+            m_bsFavorites.Filter = "(Name LIKE '%" & General.Functions.LikePatternText(strText) & "%')"
         End If
     End Sub
 

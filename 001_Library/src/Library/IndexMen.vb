@@ -128,7 +128,7 @@ Friend Class IndexMen
 
         ' Uses '*' wildcards, puts wildcards and brackets of the text in brackets and doubles
         ' quotes, e.g. "d'a" gives "Text LIKE '*d''a*'". Returns the number of rows that match.
-        m_table.DefaultBindingSource().Filter = ColumnsIndexMen.Text.ToString() & " LIKE '*" & System.Text.RegularExpressions.Regex.Replace(strText, "[\[\]*%]", "[$0]").Replace("'", "''") & "*'"
+        m_table.DefaultBindingSource().Filter = ColumnsIndexMen.Text.ToString() & " LIKE '*" & General.Functions.LikePatternText(strText) & "*'"
         Filter = m_table.DefaultBindingSource().Count
 
     End Function

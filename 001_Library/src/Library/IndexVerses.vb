@@ -127,7 +127,7 @@ Friend Class IndexVerses
 
         ' Uses '*' wildcards, puts wildcards and brackets of the text in brackets and doubles
         ' quotes, e.g. "d'a" gives "Text LIKE '*d''a*'". Returns the number of rows that match.
-        m_table.DefaultBindingSource().Filter = ColumnsIndexVerses.Text.ToString() & " LIKE '*" & System.Text.RegularExpressions.Regex.Replace(strText, "[\[\]*%]", "[$0]").Replace("'", "''") & "*'"
+        m_table.DefaultBindingSource().Filter = ColumnsIndexVerses.Text.ToString() & " LIKE '*" & General.Functions.LikePatternText(strText) & "*'"
         Filter = m_table.DefaultBindingSource().Count()
 
     End Function

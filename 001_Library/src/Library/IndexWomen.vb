@@ -79,7 +79,7 @@ Friend Class IndexWomen
 		' Wildcards and brackets are put in brackets, quotes are doubled, and the text is wrapped
 		' in * wildcards, so it matches anywhere in the entry. The return value is the number of
 		' rows still visible after filtering.
-		m_table.DefaultBindingSource.Filter = ColumnsIndexWomen.Text.ToString + " LIKE '*" + Replace(System.Text.RegularExpressions.Regex.Replace(strText, "[\[\]*%]", "[$0]"), "'", "''") + "*'"
+		m_table.DefaultBindingSource.Filter = ColumnsIndexWomen.Text.ToString + " LIKE '*" + General.Functions.LikePatternText(strText) + "*'"
 		Return m_table.DefaultBindingSource.Count
 	End Function
 	Public Sub Clear() Implements IIndex.Clear

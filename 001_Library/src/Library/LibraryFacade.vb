@@ -95,7 +95,7 @@ Friend Class LibraryFacade
 		' Wildcards and brackets are put in brackets and quotes are doubled, so the name matches as
 		' typed and stays inside the filter literal. An empty name gives an empty filter, which
 		' clears any filtering.
-		If strBookName.Length <> 0 Then strFilter += "(" + ColumnsBooks.BookName.ToString() + " LIKE '%" + System.Text.RegularExpressions.Regex.Replace(strBookName, "[\[\]*%]", "[$0]").Replace("'", "''") + "%') AND "
+		If strBookName.Length <> 0 Then strFilter += "(" + ColumnsBooks.BookName.ToString() + " LIKE '%" + General.Functions.LikePatternText(strBookName) + "%') AND "
 		' Removes the last " AND ", which is five characters.
 		If (strFilter.Length <> 0) Then strFilter = strFilter.Remove(strFilter.Length - 5)
 		bsBooks.Filter = strFilter

@@ -226,7 +226,7 @@ Friend Class Scopes
         Else
             ' Wildcards and brackets are put in brackets, and single quotes are doubled so the
             ' text stays one string literal. For example, "a'b" gives (Name LIKE '%a''b%').
-            m_bsScopes.Filter = "(" & ColumnsScopes.Name.ToString() & " LIKE '%" & System.Text.RegularExpressions.Regex.Replace(strText, "[\[\]*%]", "[$0]").Replace("'", "''") & "%')"
+            m_bsScopes.Filter = "(" & ColumnsScopes.Name.ToString() & " LIKE '%" & General.Functions.LikePatternText(strText) & "%')"
         End If
     End Sub
 
