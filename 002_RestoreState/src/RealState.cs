@@ -49,7 +49,7 @@ namespace RestoreState
 			public bool    m_wasMoved = false;
 
 			private bool   m_isForm;
-			public  Control m_parent;
+			public  Control m_control;
 			public  string m_subRegPath;
 
 			/// <summary>
@@ -63,14 +63,14 @@ namespace RestoreState
 				RestoreColumnsWidth  = false;
 				RestoreItemsHistory  = 0;
 
-				m_parent = (Control)o;
+				m_control = (Control)o;
 				m_isForm = o is Form;
 				// The control's own name is the last segment of its registry key.
-				m_subRegPath = o is Form ? ((Form)o).Name : m_parent.Name;
+				m_subRegPath = o is Form ? ((Form)o).Name : m_control.Name;
 
-				m_parent.FontChanged += new EventHandler(OnFontChanged);
-				m_parent.Resize      += new EventHandler(OnResize);
-				m_parent.Move        += new EventHandler(OnMove);
+				m_control.FontChanged += new EventHandler(OnFontChanged);
+				m_control.Resize      += new EventHandler(OnResize);
+				m_control.Move        += new EventHandler(OnMove);
 			}
 
 			private void OnFontChanged(object sender, EventArgs e)
@@ -83,12 +83,12 @@ namespace RestoreState
 				// Only a form in the Normal state updates the stored size, so closing a maximized
 				// or minimized window keeps the last normal bounds to restore under the saved
 				// WindowState. Non-form controls always record.
-				if( !m_isForm || (((Form)m_parent).WindowState == FormWindowState.Normal) )
+				if( !m_isForm || (((Form)m_control).WindowState == FormWindowState.Normal) )
 				{
 					m_wasResized = true;
 
-					m_normalWidth     = m_parent.Width;
-					m_normalHeight    = m_parent.Height;
+					m_normalWidth     = m_control.Width;
+					m_normalHeight    = m_control.Height;
 				}
 			}
 
@@ -96,12 +96,12 @@ namespace RestoreState
 			{
 				// Same rule as OnResize: moves while maximized or minimized are ignored, so Left
 				// and Top stay the last normal position.
-				if( !m_isForm || (((Form)m_parent).WindowState == FormWindowState.Normal) )
+				if( !m_isForm || (((Form)m_control).WindowState == FormWindowState.Normal) )
 				{
 					m_wasMoved = true;
 					
-					m_normalLeft      = m_parent.Left;
-					m_normalTop       = m_parent.Top;
+					m_normalLeft      = m_control.Left;
+					m_normalTop       = m_control.Top;
 				}
 			}	
 		}
@@ -343,9 +343,9 @@ namespace RestoreState
 					RegistryKey key = Registry.CurrentUser.OpenSubKey(path + @"\ColumnHeaders");
 					if( key != null)
 					{
-						if( p.m_parent is ListView )
+						if( p.m_control is ListView )
 							LoadListViewColumns(key, p);
-						else if( p.m_parent is DataGridView )
+						else if( p.m_control is DataGridView )
 							LoadDataGridViewColumns(key, p);
 						key.Close();
 					}
@@ -356,7 +356,7 @@ namespace RestoreState
 					RegistryKey key = Registry.CurrentUser.OpenSubKey(path + @"\Items");
 					if( key != null)
 					{
-						if( p.m_parent is ComboBox )
+						if( p.m_control is ComboBox )
 							LoadComboboxItemsHistory(key, p);
 						key.Close();
 					}
@@ -379,11 +379,11 @@ namespace RestoreState
 				//Save control location and state
 				if( p.RestoreLocation)
 				{
-					if( p.m_parent is Form )
+					if( p.m_control is Form )
 					{
 						// WindowState is written on every close, even when nothing moved, so a
 						// form closed maximized reopens maximized.
-						FormWindowState state = ((Form)p.m_parent).WindowState;
+						FormWindowState state = ((Form)p.m_control).WindowState;
 						key.SetValue("WindowState", (int)state);
 					}
 					SaveControlLocation(key, p);
@@ -398,21 +398,21 @@ namespace RestoreState
 				}
 
 				//Save column widths
-				if( p.RestoreColumnsWidth && p.m_parent != null)
+				if( p.RestoreColumnsWidth && p.m_control != null)
 				{
 					RegistryKey chKey = Registry.CurrentUser.CreateSubKey(path + @"\ColumnHeaders");
-					if( p.m_parent is ListView)
+					if( p.m_control is ListView)
 						SaveListViewColumns(chKey, p);
-					else if( p.m_parent is DataGridView )
+					else if( p.m_control is DataGridView )
 						SaveDataGridViewColumns(chKey, p);
 					chKey.Close();
 				}
 
 				//Save combobox history
-				if( p.RestoreItemsHistory != 0 && p.m_parent != null)
+				if( p.RestoreItemsHistory != 0 && p.m_control != null)
 				{
 					RegistryKey itemsKey = Registry.CurrentUser.CreateSubKey(path + @"\Items");
-					if( p.m_parent is ComboBox )
+					if( p.m_control is ComboBox )
 						SaveComboboxItemsHistory(itemsKey, p);
 					itemsKey.Close();
 				}
@@ -439,7 +439,7 @@ namespace RestoreState
 				{
 					if( s.Bounds.Contains(location) )
 					{
-						p.m_parent.Location = location;
+						p.m_control.Location = location;
 						break;
 					}
 				}
@@ -451,12 +451,12 @@ namespace RestoreState
 
 			if(width != null && height != null)
 			{
-				p.m_parent.Size = new Size((int)width, (int)height);
+				p.m_control.Size = new Size((int)width, (int)height);
 				// Cleared for the same reason as m_wasMoved: the restore itself raises Resize.
 				p.m_wasResized = false;
 			}
 
-			Form f = p.m_parent as Form;
+			Form f = p.m_control as Form;
 			if(f != null && wstate != null )
 			{
 				// WindowState is set after Location and Size so the normal bounds are in place
@@ -493,7 +493,7 @@ namespace RestoreState
 			{
 				// FontSize is read back with Convert.ToSingle because the registry stores the
 				// float as a string.
-				p.m_parent.Font = new Font((string)name, Convert.ToSingle(size));
+				p.m_control.Font = new Font((string)name, Convert.ToSingle(size));
 				// Cleared so the FontChanged raised by this assignment does not cause a rewrite at
 				// close.
 				p.m_wasFontChanged = false;
@@ -504,14 +504,14 @@ namespace RestoreState
 		{
 			if( p.m_wasFontChanged )
 			{
-				key.SetValue("FontName",  p.m_parent.Font.Name);
-				key.SetValue("FontSize",  p.m_parent.Font.Size);
+				key.SetValue("FontName",  p.m_control.Font.Name);
+				key.SetValue("FontSize",  p.m_control.Font.Size);
 			}
 		}
 
 		private void LoadListViewColumns(RegistryKey key, Properties p)
 		{
-			ListView l = p.m_parent as ListView;
+			ListView l = p.m_control as ListView;
 			
 			if( l != null && key != null )
 				for( int i = 0; i < l.Columns.Count; ++i)
@@ -526,14 +526,14 @@ namespace RestoreState
 
 		private void SaveListViewColumns(RegistryKey key, Properties p)
 		{
-			ListView l = p.m_parent as ListView;
+			ListView l = p.m_control as ListView;
 			for( int i = 0; i < l.Columns.Count; ++i)
 				key.SetValue(l.Columns[i].Index.ToString(), l.Columns[i].Width);
 		}
 		
 		private void LoadDataGridViewColumns(RegistryKey key, Properties p)
 		{
-			DataGridView dg = p.m_parent as DataGridView;
+			DataGridView dg = p.m_control as DataGridView;
 			
 			if( dg != null && key != null )
 				for( int i = 0; i < dg.Columns.Count; ++i)
@@ -548,14 +548,14 @@ namespace RestoreState
 
 		private void SaveDataGridViewColumns(RegistryKey key, Properties p)
 		{
-			DataGridView dg = p.m_parent as DataGridView;
+			DataGridView dg = p.m_control as DataGridView;
 			for( int i = 0; i < dg.Columns.Count; ++i)
 				key.SetValue(dg.Columns[i].Name, dg.Columns[i].Width);
 		}
 
 		private void LoadComboboxItemsHistory(RegistryKey key, Properties p)
 		{
-			ComboBox c = p.m_parent as ComboBox;
+			ComboBox c = p.m_control as ComboBox;
 			
 			if( c != null && key != null )
 				for( int i = 0; i < p.RestoreItemsHistory; ++i)
@@ -568,7 +568,7 @@ namespace RestoreState
 
 		private void SaveComboboxItemsHistory(RegistryKey key, Properties p)
 		{
-			ComboBox c = p.m_parent as ComboBox;
+			ComboBox c = p.m_control as ComboBox;
 			// Saves at most RestoreItemsHistory entries, starting from the top of the list. With a
 			// limit of 10 and 4 items, values "0" to "3" are written. Older values at higher
 			// indexes stay in the key.
