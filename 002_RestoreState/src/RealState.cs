@@ -66,7 +66,7 @@ namespace RestoreState
 				m_control = (Control)o;
 				m_isForm = o is Form;
 				// The control's own name is the last segment of its registry key.
-				m_subRegPath = o is Form ? ((Form)o).Name : m_control.Name;
+				m_subRegPath = m_control.Name;
 
 				m_control.FontChanged += new EventHandler(OnFontChanged);
 				m_control.Resize      += new EventHandler(OnResize);
@@ -209,12 +209,11 @@ namespace RestoreState
 		}
 		private bool ShouldSerializeRestoreLocation(Control c)
 		{
-			if( this[c].RestoreLocation ) return true;
-			else return false;
+			return this[c].RestoreLocation;
 		}
 		private void ResetRestoreLocation(Control c)
 		{
-			this[c].RestoreLocation = c is Form ? true : false;
+			this[c].RestoreLocation = c is Form;
 		}
 
 
@@ -230,8 +229,7 @@ namespace RestoreState
 		}
 		private bool ShouldSerializeRestoreFont(Control c)
 		{
-			if( this[c].RestoreFont ) return true;
-			else return false;
+			return this[c].RestoreFont;
 		}
 
 
@@ -434,8 +432,7 @@ namespace RestoreState
 			if(left != null && top != null )
 			{
 				Point location = new Point((int)left, (int)top);
-				Screen[] scr = Screen.AllScreens;
-				foreach(Screen s in scr)
+				foreach(Screen s in Screen.AllScreens)
 				{
 					if( s.Bounds.Contains(location) )
 					{
@@ -586,21 +583,19 @@ namespace RestoreState
 		{
 			// Every Control can be extended. The typed ProvideProperty attributes limit which
 			// properties the designer shows for each control type.
-			if( o is Control) return true;
-			else return false;
+			return o is Control;
 		}
 	}
 
 	class RealStateDesigner: ComponentDesigner
 	{
-		[Obsolete("This method has this comment in the original code: This method has been deprecated. Use InitializeNewComponent instead.  http://go.microsoft.com/fwlink/?linkid=14202")]
+		[Obsolete("This method has been deprecated. Use InitializeNewComponent instead.  http://go.microsoft.com/fwlink/?linkid=14202")]
 		public override void OnSetComponentDefaults()
 		{
 			RealState rs = (RealState)Component;
 			// At design time the first component in the container is taken as the root control and
 			// becomes the parent.
 			rs.Parent = (Control)Component.Site.Container.Components[0];
-			return;
 		}
 	}
 }
