@@ -12,8 +12,8 @@ Friend Class Configuration
     ''' The whole stream is parsed here, so later getters query the in-memory tree and never touch
     ''' the stream again.
     ''' </summary>
-    Public Sub New(ByVal strConfigFile As System.IO.Stream)
-        m_xpathdoc = New XPathDocument(strConfigFile)
+    Public Sub New(ByVal oConfigStream As System.IO.Stream)
+        m_xpathdoc = New XPathDocument(oConfigStream)
     End Sub
 
     Public Function CreateDatabase() As DAL.IDatabase

@@ -424,15 +424,15 @@ Namespace Library
 
         Public Function LoadPartPage(ByVal nPart As Integer, ByVal nPage As Integer) As Boolean
             Dim bResult As Boolean = False
-            Dim objIDs As Object
+            Dim objID As Object
 
             Select Case Me.m_mode
                 Case Modes.Paragraph
                     ' ExecuteScalar yields the first paragraph on that page under m_strOrder.
                     ' Nothing means the page does not exist.
-                    objIDs = Me.GetParagraphID(nPart, nPage)
-                    If objIDs IsNot Nothing Then
-                        bResult = Me.LoadParagraph(Fix(objIDs), False)
+                    objID = Me.GetParagraphID(nPart, nPage)
+                    If objID IsNot Nothing Then
+                        bResult = Me.LoadParagraph(Fix(objID), False)
                     End If
 
                 Case Modes.Page

@@ -13,10 +13,10 @@ Friend Class LibraryFacade
 	Private m_etBooksPages As HECTable
 	Private m_etBooksTree As HECTable
 	Private m_etSubjectsTree As HECTable
-	Public Sub New(ByVal strConfigFile As IO.Stream)
+	Public Sub New(ByVal oConfigStream As IO.Stream)
 		' The configuration must be created first: the database, the comments, scopes and
 		' favorites paths, and the engine paths all come from it.
-		m_configfile = New Configuration(strConfigFile)
+		m_configfile = New Configuration(oConfigStream)
 		m_db = m_configfile.CreateDatabase()
 		m_comments = New Comments(m_configfile.GetCommentsPath())
 		m_scopes = New Scopes(m_configfile.GetScopesPath())
@@ -128,34 +128,34 @@ Friend Class LibraryFacade
 		Return New ResultSetTree(m_db.CreateTable(), strColID, strColText, strColParentID, strColIsLeaf, strBookTreeTable, strBookTreeFields, strBookTreeCondition, strBookTreeOrder, strParentIDValue, strIsLeafValue, m_etBooksTree, strEngineFixedQuery)
 	End Function
 	Public Function CreateDocument(ByVal nBookID As Integer, ByVal xsltrans As Xml.Xsl.XslCompiledTransform) As Document
-		Dim strBookTreeTable As String
+		Dim strDocumentTable As String
 		Dim strColID As String
 		Dim strColText As String
-		Dim strColParentID As String
-		Dim strColIsLeaf As String
-		Dim strBookTreeFields As String
-		Dim strBookTreeCondition As String
-		Dim strBookTreeOrder As String
-		Dim strParentIDValue As String
-		Dim strIsLeafValue As String
-		Dim strEngineFixedQuery As String
+		Dim strColParagraphID As String
+		Dim strColPart As String
+		Dim strDocumentFields As String
+		Dim strDocumentCondition As String
+		Dim strDocumentOrder As String
+		Dim strColPageFrom As String
+		Dim strColPageTo As String
+		Dim strXSLFile As String
 		Dim analyzers() As IAnalyzer
-		strBookTreeTable = ""
+		strDocumentTable = ""
 		strColID = ""
 		strColText = ""
-		strColParentID = ""
-		strColIsLeaf = ""
-		strBookTreeFields = ""
-		strBookTreeCondition = ""
-		strBookTreeOrder = ""
-		strParentIDValue = ""
-		strIsLeafValue = ""
-		strEngineFixedQuery = ""
-		m_configfile.GetDocument(nBookID, strBookTreeTable, strBookTreeFields, strBookTreeCondition, strBookTreeOrder, strColID, strColText, strColParentID, strColIsLeaf, strParentIDValue, strIsLeafValue, strEngineFixedQuery)
+		strColParagraphID = ""
+		strColPart = ""
+		strDocumentFields = ""
+		strDocumentCondition = ""
+		strDocumentOrder = ""
+		strColPageFrom = ""
+		strColPageTo = ""
+		strXSLFile = ""
+		m_configfile.GetDocument(nBookID, strDocumentTable, strDocumentFields, strDocumentCondition, strDocumentOrder, strColID, strColText, strColParagraphID, strColPart, strColPageFrom, strColPageTo, strXSLFile)
 		' The analyzers receive the database and the page and subject engine tables, and the
 		' document is built with them.
 		analyzers = m_configfile.GetAnalyzers(m_db, m_etBooksPages, m_etSubjectsTree)
-		Return New Document(m_db, nBookID, strColID, strColText, strColParentID, strColIsLeaf, strParentIDValue, strIsLeafValue, strBookTreeTable, strBookTreeFields, strBookTreeCondition, strBookTreeOrder, xsltrans, analyzers, m_etBooksPages)
+		Return New Document(m_db, nBookID, strColID, strColText, strColParagraphID, strColPart, strColPageFrom, strColPageTo, strDocumentTable, strDocumentFields, strDocumentCondition, strDocumentOrder, xsltrans, analyzers, m_etBooksPages)
 	End Function
 	Public Function GetIndices() As IIndex()
 		Return m_configfile.GetIndices(m_db, m_etBooksPages)
@@ -266,7 +266,7 @@ Friend Class LibraryFacade
 				strResultTitle += "على مستوى اللواصق"
 		End Select
 		' **** __CUSTOMIZE_RESULT_TITLE__ ****
-		strDBOrderQuery = ColumnsDocsPages.TextData.ToString + "=" + strQueryWords + ""
+		strDBOrderQuery = ColumnsDocsPages.TextData.ToString + "=" + strQueryWords
 		strQueryWords = ColumnsDocsPages.TextData.ToString + "=" + strQueryWords
 		If naBooksIDs.Length <> 0 Then
 			strQueryWords += " AND (" + ColumnsDocsPages.BookID.ToString + " IN ("
