@@ -53,7 +53,7 @@ Class DatabaseAccess
     ''' <summary>
     ''' strError is empty on success and holds the exception message on failure.
     ''' </summary>
-    Public Function ConnectionTest(<Runtime.InteropServices.Out()> ByRef strError As String) As Boolean Implements IDatabase.ConnectionTest
+    Public Function ConnectionTest(ByRef strError As String) As Boolean Implements IDatabase.ConnectionTest
         Try
             Me.m_con.Open()
             Me.m_con.Close()

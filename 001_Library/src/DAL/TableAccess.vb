@@ -51,11 +51,9 @@ Implements ITable
             'only creates the comand builder to update
             'the table when is marked as updatable
             m_da.FillSchema(m_dt, System.Data.SchemaType.Mapped)
-            ' The chained assignments leave all three commands as Nothing before the builder
-            ' creates new ones.
             m_da.InsertCommand = Nothing
-            m_da.DeleteCommand = m_da.InsertCommand
-            m_da.UpdateCommand = m_da.DeleteCommand
+            m_da.DeleteCommand = Nothing
+            m_da.UpdateCommand = Nothing
             cb = New System.Data.OleDb.OleDbCommandBuilder(m_da)
             m_da.UpdateCommand = cb.GetUpdateCommand
             m_da.DeleteCommand = cb.GetDeleteCommand
@@ -109,7 +107,7 @@ Implements ITable
             '' user interface warns must be here and not how I'm doing now
             '' but let it be this way. 
 
-            Dim i, j, k, l, m As Integer
+            Dim i As Integer
             Dim cmd As System.Data.OleDb.OleDbCommand
             Dim dr As System.Data.DataRow
             Dim values() As Object
