@@ -55,7 +55,7 @@ Public Class frmDlgSettings
     Private Sub frmDlgSettings_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load, Me.Click
     End Sub
 
-    Private Sub frmDlgBooks_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmDlgSettings_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
     End Sub
 
     Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)

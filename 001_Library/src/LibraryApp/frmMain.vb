@@ -5,8 +5,6 @@ Imports XtremeSkinFramework
 Namespace LibraryApp
 Partial Public Class frmMain
 
-    Protected lDocumentCount As New Integer
-
     ''' <summary>
     ''' Created on first attach of pane 40200 and kept for later attaches.
     ''' </summary>
@@ -65,8 +63,8 @@ Partial Public Class frmMain
         commandbarView.Add(XTPControlType.xtpControlButton, 10203, "المجالات ...", -1, False)
         commandbarView.Add(XTPControlType.xtpControlButton, 10204, "المفضلات", -1, False)
         commandbarView.Add(XTPControlType.xtpControlButton, 10205, "الإعدادات", -1, False)
-        Dim bCopyControl = commandbarView.Add(XTPControlType.xtpControlButton, 10206, "خروج", -1, False)
-        bCopyControl.BeginGroup = True
+        Dim controlGroupStart = commandbarView.Add(XTPControlType.xtpControlButton, 10206, "خروج", -1, False)
+        controlGroupStart.BeginGroup = True
 
         ' Add the Indices popup
         Dim popupIndices As CommandBarPopup = CType(CommandBars.ActiveMenuBar.Controls.Add(XTPControlType.xtpControlPopup, 0, "فهارس", -1, False), CommandBarPopup)
@@ -82,16 +80,16 @@ Partial Public Class frmMain
         commandbarSearch.Add(XTPControlType.xtpControlButton, 10402, "موضوعي", -1, False)
 
         ' Add the Windows popup
-        Dim popupWindow1 As CommandBarPopup = CType(CommandBars.ActiveMenuBar.Controls.Add(XTPControlType.xtpControlPopup, 0, "نوافذ", -1, False), CommandBarPopup)
-        Dim commandbarWindow = popupWindow1.CommandBar.Controls
+        Dim popupWindow As CommandBarPopup = CType(CommandBars.ActiveMenuBar.Controls.Add(XTPControlType.xtpControlPopup, 0, "نوافذ", -1, False), CommandBarPopup)
+        Dim commandbarWindow = popupWindow.CommandBar.Controls
         commandbarWindow.Add(XTPControlType.xtpControlButton, 10502, "ترتيب أفقي", -1, False)
         commandbarWindow.Add(XTPControlType.xtpControlButton, 10503, "ترتيب رأسي", -1, False)
         commandbarWindow.Add(XTPControlType.xtpControlButton, 10501, "متجاور", -1, False)
-        Dim bCloseWindowControl = commandbarWindow.Add(XTPControlType.xtpControlButton, 10504, "غلق النافذة الحالية", -1, False)
-        bCloseWindowControl.BeginGroup = True
+        Dim controlCloseWindow = commandbarWindow.Add(XTPControlType.xtpControlButton, 10504, "غلق النافذة الحالية", -1, False)
+        controlCloseWindow.BeginGroup = True
         commandbarWindow.Add(XTPControlType.xtpControlButton, 10505, "غلق جميع النوافذ", -1, False)
-        Dim p As CommandBarControl = commandbarWindow.Add(XTPControlType.xtpControlButton, 35000, "+Window List", -1, False)
-        p.BeginGroup = True
+        Dim controlWindowList As CommandBarControl = commandbarWindow.Add(XTPControlType.xtpControlButton, 35000, "+Window List", -1, False)
+        controlWindowList.BeginGroup = True
 
         ' Add the Help popup
         Dim popupHelp As CommandBarPopup = CType(CommandBars.ActiveMenuBar.Controls.Add(XTPControlType.xtpControlPopup, 0, "مساعدة", -1, False), CommandBarPopup)
@@ -110,12 +108,12 @@ Partial Public Class frmMain
         commandbarStandardControls.Add(XTPControlType.xtpControlButton, 10402, "البحث الموضوعي", -1, False)
 
         ' Only the comments button starts a new group. The variable is simply reused.
-        bCopyControl = commandbarStandardControls.Add(XTPControlType.xtpControlButton, 10202, "تعليقات المستخدم", -1, False)
-        bCopyControl.BeginGroup = True
+        controlGroupStart = commandbarStandardControls.Add(XTPControlType.xtpControlButton, 10202, "تعليقات المستخدم", -1, False)
+        controlGroupStart.BeginGroup = True
 
-        bCloseWindowControl = commandbarStandardControls.Add(XTPControlType.xtpControlButton, 10203, "المجالات", -1, False)
-        bCloseWindowControl = commandbarStandardControls.Add(XTPControlType.xtpControlButton, 10204, "المفضلات", -1, False)
-        bCloseWindowControl = commandbarStandardControls.Add(XTPControlType.xtpControlButton, 10205, "الإعدادات", -1, False)
+        commandbarStandardControls.Add(XTPControlType.xtpControlButton, 10203, "المجالات", -1, False)
+        commandbarStandardControls.Add(XTPControlType.xtpControlButton, 10204, "المفضلات", -1, False)
+        commandbarStandardControls.Add(XTPControlType.xtpControlButton, 10205, "الإعدادات", -1, False)
 
         ' Add the keyboard short cuts (8 = Ctrl, 16 = Alt, 78 = N, 115 = F4)
         CommandBars.KeyBindings.Add(8, 78, 10201)
@@ -229,12 +227,10 @@ Partial Public Class frmMain
     ''' Does nothing when the file does not exist, so the current background stays.
     ''' </summary>
     Private Sub LoadBackgroundImage(ByVal strPath As String)
-        Dim mBackgroundImagePath As String = strPath
-
         Me.BackgroundImageLayout = ImageLayout.Stretch
 
-        If System.IO.File.Exists(mBackgroundImagePath) Then
-            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(mBackgroundImagePath)
+        If System.IO.File.Exists(strPath) Then
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(strPath)
             fs.Position = 0
             For Each control As Control In Me.Controls
                 If TypeOf control Is MdiClient Then
@@ -332,7 +328,7 @@ Partial Public Class frmMain
                 reader.Close()
 
                 'Get the font family and font size
-                Dim rxMain As New System.Text.RegularExpressions.Regex("body { font-family:'(?<FontFamilty>.+?)'; font-size:(?<FontSize>\d+)pt; text-align:justify; }", System.Text.RegularExpressions.RegexOptions.Singleline)
+                Dim rxMain As New System.Text.RegularExpressions.Regex("body { font-family:'(?<FontFamily>.+?)'; font-size:(?<FontSize>\d+)pt; text-align:justify; }", System.Text.RegularExpressions.RegexOptions.Singleline)
                 Dim mMain As System.Text.RegularExpressions.Match = rxMain.Match(strContents)
 
                 Dim form As New frmDlgSettings()
@@ -432,7 +428,7 @@ Partial Public Class frmMain
                 Me.LayoutMdi(System.Windows.Forms.MdiLayout.TileVertical)
 
             Case 10504 'Close Window
-                If (Me.ActiveMdiChild Is Nothing) = False Then Me.ActiveMdiChild.Close()
+                If Me.ActiveMdiChild IsNot Nothing Then Me.ActiveMdiChild.Close()
 
             Case 10505 'Close All Window
                 For Each form As System.Windows.Forms.Form In Me.MdiChildren

@@ -1,5 +1,4 @@
 Imports Library
-Imports General.Constants
 
 Namespace LibraryApp
 ''' <summary>
@@ -142,8 +141,8 @@ Public Class frmPaneAnalysis
                Case AnalyzersTypes.HadithSharkh
                   tabAnalysis.TabPages.Add(tpHadithSharkh)
                   dgvHadithSharkh.DataSource = m_aAnalyzers(i).ItemBindingSource
-                  RemoveHandler m_aAnalyzers(i).Item_PositionChanged, AddressOf HadithSharkh_PositionChanged
-                  AddHandler m_aAnalyzers(i).Item_PositionChanged, AddressOf HadithSharkh_PositionChanged
+                  RemoveHandler m_aAnalyzers(i).Item_PositionChanged, AddressOf HadithSharkhItem_PositionChanged
+                  AddHandler m_aAnalyzers(i).Item_PositionChanged, AddressOf HadithSharkhItem_PositionChanged
             End Select
          Next
          m_bIsTabClearing = False
@@ -297,7 +296,7 @@ Public Class frmPaneAnalysis
 
    '' handle dgvHadith Sharh sort event
    Private Sub dgvHadithSharkh_Sorted(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvHadithSharkh.Sorted
-      HadithSharkh_PositionChanged(Nothing, Nothing)
+      HadithSharkhItem_PositionChanged(Nothing, Nothing)
    End Sub
 
    '' handle AyatTafseer item position changed event
@@ -373,7 +372,7 @@ Public Class frmPaneAnalysis
    End Sub
 
    '' handle HadithSharkh item position changed event
-   Private Sub HadithSharkh_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub HadithSharkhItem_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
       If tabAnalysis.SelectedIndex = -1 Then Return
       If m_aAnalyzers(tabAnalysis.SelectedIndex).Type <> AnalyzersTypes.HadithSharkh Then Return
 
@@ -439,19 +438,19 @@ Public Class frmPaneAnalysis
 
       ' Opens the subject search at the selected subject's ID. A new child book opens only if the
       ' dialog returns OK.
-      Dim frmDlgSearch As New frmDlgSearch(frmDlgSearch.SearchTypes.Subjects)
-      frmDlgSearch.SubjectID = Fix(m_aAnalyzers(tabAnalysis.SelectedIndex).SelectedItemPositionGet(ColumnsAnalyzerSubjects.ID.ToString))
+      Dim frmSearch As New frmDlgSearch(frmDlgSearch.SearchTypes.Subjects)
+      frmSearch.SubjectID = Fix(m_aAnalyzers(tabAnalysis.SelectedIndex).SelectedItemPositionGet(ColumnsAnalyzerSubjects.ID.ToString))
 
-      If frmDlgSearch.ShowDialog = Windows.Forms.DialogResult.OK Then
+      If frmSearch.ShowDialog = Windows.Forms.DialogResult.OK Then
          ' True is passed here, where the show-book handlers pass False, because the book is
          ' loaded from search results rather than from a book and paragraph.
-         Dim frmBook As frmChildBook = MainWindow.CreateChildBook(frmDlgSearch.Title, True)
-         frmBook.LoadBySearch(frmDlgSearch.SearchResult)
+         Dim frmBook As frmChildBook = MainWindow.CreateChildBook(frmSearch.Title, True)
+         frmBook.LoadBySearch(frmSearch.SearchResult)
       End If
    End Sub
 
-   '' handle btnSharkhLoadPosition's click event
-   Private Sub btnSharkhLoadPosition_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHadithSharkhLoadPosition.Click
+   '' handle btnHadithSharkhLoadPosition's click event
+   Private Sub btnHadithSharkhLoadPosition_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHadithSharkhLoadPosition.Click
       If tabAnalysis.SelectedIndex = -1 Then Return
 
       Dim frmBook As frmChildBook = MainWindow.CreateChildBook(m_aAnalyzers(tabAnalysis.SelectedIndex).SelectedItemPositionGet(ColumnsAnalyzerHadithSharkh.BookName.ToString).ToString, False)
@@ -528,12 +527,12 @@ Public Class frmPaneAnalysis
    ''' <summary>
    ''' Read only by tabAnalysis_SelectedIndexChanged.
    ''' </summary>
-   Private m_bIsTabClearing As Boolean '   '' is True when clearing tabAnalysis
-   Private m_frmParentCustom As Form '   '' The child form that's parent to this form
+   Private m_bIsTabClearing As Boolean ' is True when clearing tabAnalysis
+   Private m_frmParentCustom As Form ' The child form that's parent to this form
    ''' <summary>
    ''' Index i matches tab page i of tabAnalysis once the Analyzers setter has run.
    ''' </summary>
-   Private m_aAnalyzers() As IAnalyzer '   '' Array of analyzers that represent them available in this text
+   Private m_aAnalyzers() As IAnalyzer ' Array of analyzers that represent them available in this text
    Private m_frmContentFullScreen As frmDlgContentFullScreen
 #End Region
 

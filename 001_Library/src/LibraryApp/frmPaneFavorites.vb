@@ -13,7 +13,7 @@ Public Class frmPaneFavorites
         Me.btnFavoritesDelete.Enabled = Not (m_bsFavorites.Count = 0 OrElse Program.LibraryFacade.Favorites.FavoritesGetIsFixed(m_bsFavorites.Position))
         Me.btnFavoritesUpdate.Enabled = Me.btnFavoritesDelete.Enabled
 
-        Me.btnFavoriteDetailsDelete.Enabled = Not (m_bsFavoriteDetails.Count = 0)
+        Me.btnFavoriteDetailsDelete.Enabled = m_bsFavoriteDetails.Count <> 0
         Me.btnFavoriteDetailsDisplay.Enabled = Me.btnFavoriteDetailsDelete.Enabled
 
     End Sub
@@ -50,7 +50,7 @@ Public Class frmPaneFavorites
         dgvcFavoriteDetailsID.DataPropertyName = Favorites.ColumnsFavoritesDetails.ID.ToString()
         dgvcFavoriteDetailsFavoriteID.DataPropertyName = Favorites.ColumnsFavoritesDetails.FavoriteID.ToString()
         dgvcFavoriteDetailsBookID.DataPropertyName = Favorites.ColumnsFavoritesDetails.BookID.ToString()
-        dgvcFavoriteDetailsBookID.DataSource() = Program.LibraryFacade.BooksLoadTable(strDisplayMember, strValueMember)
+        dgvcFavoriteDetailsBookID.DataSource = Program.LibraryFacade.BooksLoadTable(strDisplayMember, strValueMember)
         dgvcFavoriteDetailsBookID.DisplayMember = strDisplayMember
         dgvcFavoriteDetailsBookID.ValueMember = strValueMember
 
