@@ -132,14 +132,11 @@ Namespace Library
             Dim itrReferences As Xml.XPath.XPathNodeIterator
             itrReferences = navDoc.Select(m_strXPathCondition)
 
-            Dim obj As Object
-
             While itrReferences.MoveNext()
-                obj = itrReferences.Current.GetAttribute(m_strAttribute, "")
-                m_lstItems.Add(obj)
+                m_lstItems.Add(itrReferences.Current.GetAttribute(m_strAttribute, ""))
             End While
 
-            Return Not (itrReferences.Count = 0)
+            Return itrReferences.Count <> 0
         End Function
 
         Public Function Highlight(ByVal strTextXML As String) As String Implements IAnalyzer.Highlight
@@ -284,22 +281,22 @@ Namespace Library
                     ") AND (" + ColumnsDocsPages.ID.ToString + " = " & _
                     m_table.DefaultDataView(nRowIndex)(ColumnsAnalyzerGhareeb.ID.ToString).ToString + _
                     ")"
-            Dim obj As Object
+            Dim oTextData As Object
 
             ' Load Record from Engine Direct Table
             m_engrs.Execute(strCriteria)
             m_engrs.MoveFirst()
 
             ' Get the value of the unbound column
-            obj = m_engrs.GetFieldValue2(ColumnsAnalyzerGhareeb.TextData.ToString)
+            oTextData = m_engrs.GetFieldValue2(ColumnsAnalyzerGhareeb.TextData.ToString)
 
-            If obj Is Nothing Then
+            If oTextData Is Nothing Then
                 Return "<Error>لم نتمكن من تحميل السجل " + vbNewLine + _
                 "Docs_Pages Table" + vbNewLine + _
                 strCriteria + _
                 "</Error>"
             Else
-                Return obj.ToString
+                Return oTextData.ToString
             End If
         End Function
 

@@ -47,13 +47,13 @@ Namespace Library
 
             ' Memories Init
             m_slstCondition = New SortedList(Of String, String)
-            Dim arrStr1() As String = strCondition.Split("$"c)
-            Dim arrStr2() As String
-            For x As Integer = 0 To arrStr1.Length - 1
-                arrStr2 = arrStr1(x).Split("|"c)
-                m_slstCondition.Add(arrStr2(0), arrStr2(1))
+            Dim arrConditions() As String = strCondition.Split("$"c)
+            Dim arrConditionParts() As String
+            For x As Integer = 0 To arrConditions.Length - 1
+                arrConditionParts = arrConditions(x).Split("|"c)
+                m_slstCondition.Add(arrConditionParts(0), arrConditionParts(1))
             Next
-            Dim arrTable1() As String
+            Dim arrTableInfo() As String
             m_bIsLoading = False
 
             ' Table Init
@@ -70,16 +70,16 @@ Namespace Library
 
             ' Destination Table Booksets
             m_slstBooks = New SortedList(Of Integer, Object()())
-            arrTable1 = strTable.Split("$"c)
-            m_strTable = arrTable1(0)
-            Dim arrStr3() As String = arrTable1(5).Split("|"c)
-            Dim arrObj As Object()()
-            Dim arrInt() As String
-            For x As Integer = 0 To arrStr3.Length - 1
-                arrInt = arrStr3(x).Split("*"c)
-                arrObj = db.GetData("SELECT " + arrTable1(1) + " FROM " + arrTable1(2) + " WHERE " + arrTable1(3).Replace("P2", arrInt(1)) + " ORDER BY " + arrTable1(4))
-                If arrObj.Length <> 0 Then
-                    m_slstBooks.Add(Integer.Parse(arrInt(0)), arrObj)
+            arrTableInfo = strTable.Split("$"c)
+            m_strTable = arrTableInfo(0)
+            Dim arrBooks() As String = arrTableInfo(5).Split("|"c)
+            Dim arrRows As Object()()
+            Dim arrBookInfo() As String
+            For x As Integer = 0 To arrBooks.Length - 1
+                arrBookInfo = arrBooks(x).Split("*"c)
+                arrRows = db.GetData("SELECT " + arrTableInfo(1) + " FROM " + arrTableInfo(2) + " WHERE " + arrTableInfo(3).Replace("P2", arrBookInfo(1)) + " ORDER BY " + arrTableInfo(4))
+                If arrRows.Length <> 0 Then
+                    m_slstBooks.Add(Integer.Parse(arrBookInfo(0)), arrRows)
                 End If
             Next
 
@@ -159,8 +159,8 @@ Namespace Library
                 Return False
             End If
             ' Check Book ID Index 0
-            Dim nBookIDKey As Integer = m_slstBooks.IndexOfKey(CInt(Fix(oaInfo(0))))
-            If nBookIDKey = -1 Then
+            Dim nBookIndex As Integer = m_slstBooks.IndexOfKey(CInt(Fix(oaInfo(0))))
+            If nBookIndex = -1 Then
                 Return False
             End If
 
@@ -168,8 +168,8 @@ Namespace Library
             ' Get valid condition
             Dim strCondition As String = ""
             For x As Integer = 0 To m_slstCondition.Count - 1
-                If m_slstCondition.Keys(x).Contains("," + m_slstBooks.Keys(nBookIDKey).ToString() + ",") Then
-                    strCondition = m_slstCondition.Values(x).Replace("P2", String.Format("{0,3:000}", m_slstBooks.Keys(nBookIDKey)))
+                If m_slstCondition.Keys(x).Contains("," + m_slstBooks.Keys(nBookIndex).ToString() + ",") Then
+                    strCondition = m_slstCondition.Values(x).Replace("P2", String.Format("{0,3:000}", m_slstBooks.Keys(nBookIndex)))
                     Exit For
                 End If
             Next
@@ -180,11 +180,11 @@ Namespace Library
 
             ' Reset Select
             Dim strSelect As String = ""
-            For x As Integer = 0 To m_slstBooks.Values(nBookIDKey).Length - 1
+            For x As Integer = 0 To m_slstBooks.Values(nBookIndex).Length - 1
                 strSelect += _
-                    "SELECT " + m_strColumns.Replace("P1", m_slstBooks.Values(nBookIDKey)(x)(0).ToString()).Replace("P2", m_slstBooks.Values(nBookIDKey)(x)(1).ToString()) + _
-                    " FROM " + m_strTable.Replace("P1", String.Format("{0,3:000}", m_slstBooks.Values(nBookIDKey)(x)(0))) + _
-                    " WHERE " + strCondition.Replace("P1", String.Format("{0,3:000}", m_slstBooks.Values(nBookIDKey)(x)(0))).Replace("P3", oaInfo(1).ToString()) + _
+                    "SELECT " + m_strColumns.Replace("P1", m_slstBooks.Values(nBookIndex)(x)(0).ToString()).Replace("P2", m_slstBooks.Values(nBookIndex)(x)(1).ToString()) + _
+                    " FROM " + m_strTable.Replace("P1", String.Format("{0,3:000}", m_slstBooks.Values(nBookIndex)(x)(0))) + _
+                    " WHERE " + strCondition.Replace("P1", String.Format("{0,3:000}", m_slstBooks.Values(nBookIndex)(x)(0))).Replace("P3", oaInfo(1).ToString()) + _
                     " UNION ALL "
             Next
             ' Check Select
@@ -199,7 +199,7 @@ Namespace Library
             m_table.Load(strSelect, False)
             m_bIsLoading = False
 
-            Return Not (m_table.DefaultDataView.Count = 0)
+            Return m_table.DefaultDataView.Count <> 0
         End Function
 
         Public Function Highlight(ByVal strTextXML As String) As String Implements IAnalyzer.Highlight
@@ -210,14 +210,14 @@ Namespace Library
             ' Validation and Initialization
             ' Paragraphs
             m_bIsLoading = True
-            Dim intBookID, intBookID_Prev As Integer
-            intBookID_Prev = -1
+            Dim nBookID, nPrevBookID As Integer
+            nPrevBookID = -1
             Dim dr As DataRow = Nothing
             m_dt.Clear()
 
             For x As Integer = 0 To m_table.DefaultDataTable.Rows.Count - 1
-                intBookID = CInt(Fix(m_table.DefaultDataTable.Rows(x)(ColumnsAnalyzerHadithSharkh.BookID.ToString)))
-                If intBookID <> intBookID_Prev Then
+                nBookID = CInt(Fix(m_table.DefaultDataTable.Rows(x)(ColumnsAnalyzerHadithSharkh.BookID.ToString)))
+                If nBookID <> nPrevBookID Then
                     ' If Not the first
                     If dr IsNot Nothing Then
                         ' Add the root closing node
@@ -227,9 +227,9 @@ Namespace Library
                     End If
 
                     ' Create New Row for next Paragraph
-                    intBookID_Prev = intBookID
+                    nPrevBookID = nBookID
                     dr = m_dt.NewRow
-                    dr(ColumnsAnalyzerHadithSharkh.BookID.ToString) = intBookID_Prev
+                    dr(ColumnsAnalyzerHadithSharkh.BookID.ToString) = nPrevBookID
                     dr(ColumnsAnalyzerHadithSharkh.BookName.ToString) = m_table.DefaultDataTable.Rows(x)(ColumnsAnalyzerHadithSharkh.BookName.ToString)
                     dr(ColumnsAnalyzerHadithSharkh.ParagraphID.ToString) = m_table.DefaultDataTable.Rows(x)(ColumnsAnalyzerHadithSharkh.ParagraphID.ToString)
                     dr(ColumnsAnalyzerHadithSharkh.Part.ToString) = m_table.DefaultDataTable.Rows(x)(ColumnsAnalyzerHadithSharkh.Part.ToString)
@@ -270,8 +270,8 @@ Namespace Library
 
         Public Function ItemGet(ByVal nRowIndex As Integer, ByVal nColumnIndex As Integer) As Object Implements IAnalyzer.ItemGet
             ' Row Index in View
-            If nRowIndex >= m_dt.Rows.Count OrElse Not _
-            nColumnIndex < m_dt.Columns.Count Then
+            If nRowIndex >= m_dt.Rows.Count OrElse _
+            nColumnIndex >= m_dt.Columns.Count Then
                 Return Nothing
             End If
 
@@ -316,22 +316,22 @@ Namespace Library
                     ") AND (" + ColumnsDocsPages.ID.ToString + " = " & _
                     m_table.DefaultDataView(nRowIndex)(ColumnsAnalyzerHadithSharkh.ID.ToString).ToString + _
                     ")"
-            Dim obj As Object
+            Dim oTextData As Object
 
             ' Load Record from Engine Direct Table
             m_engrs.Execute(strCriteria)
             m_engrs.MoveFirst()
 
             ' Get the value of the unbound column
-            obj = m_engrs.GetFieldValue2(ColumnsAnalyzerHadithSharkh.TextData.ToString)
+            oTextData = m_engrs.GetFieldValue2(ColumnsAnalyzerHadithSharkh.TextData.ToString)
 
-            If obj Is Nothing Then
+            If oTextData Is Nothing Then
                 Return "<Error>لم نتمكن من تحميل السجل " + vbNewLine + _
                 "Docs_Pages Table" + vbNewLine + _
                 strCriteria + _
                 "</Error>"
             Else
-                Return obj.ToString
+                Return oTextData.ToString
             End If
         End Function
 

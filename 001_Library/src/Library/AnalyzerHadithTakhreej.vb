@@ -120,11 +120,9 @@ Namespace Library
       doc.XmlResolver = Nothing
       doc.LoadXml(strTextXML)
       Dim nav As XPathNavigator = doc.CreateNavigator()
-      Dim iterator As XPathNodeIterator = nav.[Select](m_strXPathCondition)
-      Dim strAttribute As String
+      Dim iterator As XPathNodeIterator = nav.Select(m_strXPathCondition)
       While iterator.MoveNext()
-        strAttribute = iterator.Current.GetAttribute(m_strAttribute, "")
-        m_lstItems.Add(strAttribute)
+        m_lstItems.Add(iterator.Current.GetAttribute(m_strAttribute, ""))
       End While
 
       Return iterator.Count <> 0
@@ -135,7 +133,7 @@ Namespace Library
       doc.XmlResolver = Nothing
       doc.LoadXml(strTextXML)
       Dim nav As XPathNavigator = doc.CreateNavigator()
-      Dim iterator As XPathNodeIterator = nav.[Select](m_strXPathCondition)
+      Dim iterator As XPathNodeIterator = nav.Select(m_strXPathCondition)
       While iterator.MoveNext()
         If iterator.CurrentPosition - 1 = m_nSelectedItemIndex Then
           iterator.Current.InnerXml = "<AnalyzerSelected Type=""" & m_type.ToString() & """ ID=""" & iterator.CurrentPosition.ToString() & """>" & iterator.Current.InnerXml & "</AnalyzerSelected>"

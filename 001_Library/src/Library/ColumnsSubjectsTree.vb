@@ -12,7 +12,7 @@ Public Enum ColumnsSubjectsTree
     ''' </summary>
     ParentID
     ''' <summary>
-    ''' Takes value 2, which puts Title at 3 and moves each later member up by one.
+    ''' Item children IDs
     ''' </summary>
     ChildsIDs
     ''' <summary>
