@@ -56,7 +56,7 @@ Partial Class frmDlgIndices
         Me.tpIndicesAngels = New System.Windows.Forms.TabPage()
         Me.dgvAngels = New System.Windows.Forms.DataGridView()
         Me.tpIndicesProphets = New System.Windows.Forms.TabPage()
-        Me.DataGridView3 = New System.Windows.Forms.DataGridView()
+        Me.dgvProphets = New System.Windows.Forms.DataGridView()
         Me.tpIndicesMen = New System.Windows.Forms.TabPage()
         Me.label4 = New System.Windows.Forms.Label()
         Me.btnMenUnsearch = New System.Windows.Forms.Button()
@@ -76,32 +76,32 @@ Partial Class frmDlgIndices
         Me.dgvcWomenID = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.dgvcWomenText = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.tpIndicesPlaces = New System.Windows.Forms.TabPage()
-        Me.DataGridView6 = New System.Windows.Forms.DataGridView()
+        Me.dgvPlaces = New System.Windows.Forms.DataGridView()
         Me.tpIndicesTribesGroups = New System.Windows.Forms.TabPage()
-        Me.DataGridView7 = New System.Windows.Forms.DataGridView()
+        Me.dgvTribesGroups = New System.Windows.Forms.DataGridView()
         Me.tpIndicesHadiths = New System.Windows.Forms.TabPage()
-        Me.DataGridView8 = New System.Windows.Forms.DataGridView()
+        Me.dgvHadiths = New System.Windows.Forms.DataGridView()
         Me.tpIndicesPoetry = New System.Windows.Forms.TabPage()
-        Me.DataGridView9 = New System.Windows.Forms.DataGridView()
+        Me.dgvPoetry = New System.Windows.Forms.DataGridView()
         Me.tabIndices.SuspendLayout()
         Me.tpIndicesVerses.SuspendLayout()
         CType(Me.dgvVerses, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.tpIndicesAngels.SuspendLayout()
         CType(Me.dgvAngels, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.tpIndicesProphets.SuspendLayout()
-        CType(Me.DataGridView3, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvProphets, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.tpIndicesMen.SuspendLayout()
         CType(Me.dgvMen, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.tpIndicesWomen.SuspendLayout()
         CType(Me.dgvWomen, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.tpIndicesPlaces.SuspendLayout()
-        CType(Me.DataGridView6, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvPlaces, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.tpIndicesTribesGroups.SuspendLayout()
-        CType(Me.DataGridView7, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvTribesGroups, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.tpIndicesHadiths.SuspendLayout()
-        CType(Me.DataGridView8, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvHadiths, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.tpIndicesPoetry.SuspendLayout()
-        CType(Me.DataGridView9, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvPoetry, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'Label2
@@ -429,7 +429,7 @@ Partial Class frmDlgIndices
         '
         'tpIndicesProphets
         '
-        Me.tpIndicesProphets.Controls.Add(Me.DataGridView3)
+        Me.tpIndicesProphets.Controls.Add(Me.dgvProphets)
         Me.tpIndicesProphets.Location = New System.Drawing.Point(4, 58)
         Me.tpIndicesProphets.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
         Me.tpIndicesProphets.Name = "tpIndicesProphets"
@@ -438,23 +438,23 @@ Partial Class frmDlgIndices
         Me.tpIndicesProphets.Text = "أنبياء"
         Me.tpIndicesProphets.UseVisualStyleBackColor = True
         '
-        'DataGridView3
+        'dgvProphets
         '
-        Me.DataGridView3.AllowUserToAddRows = False
-        Me.DataGridView3.AllowUserToDeleteRows = False
-        Me.DataGridView3.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.dgvProphets.AllowUserToAddRows = False
+        Me.dgvProphets.AllowUserToDeleteRows = False
+        Me.dgvProphets.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.DataGridView3.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DataGridView3.Location = New System.Drawing.Point(5, 29)
-        Me.DataGridView3.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.DataGridView3.MultiSelect = False
-        Me.DataGridView3.Name = "DataGridView3"
-        Me.DataGridView3.ReadOnly = True
-        Me.DataGridView3.RowHeadersWidth = 25
-        Me.DataGridView3.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.DataGridView3.Size = New System.Drawing.Size(385, 225)
-        Me.DataGridView3.TabIndex = 1
+        Me.dgvProphets.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dgvProphets.Location = New System.Drawing.Point(5, 29)
+        Me.dgvProphets.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
+        Me.dgvProphets.MultiSelect = False
+        Me.dgvProphets.Name = "dgvProphets"
+        Me.dgvProphets.ReadOnly = True
+        Me.dgvProphets.RowHeadersWidth = 25
+        Me.dgvProphets.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.dgvProphets.Size = New System.Drawing.Size(385, 225)
+        Me.dgvProphets.TabIndex = 1
         '
         'tpIndicesMen
         '
@@ -660,7 +660,7 @@ Partial Class frmDlgIndices
         '
         'tpIndicesPlaces
         '
-        Me.tpIndicesPlaces.Controls.Add(Me.DataGridView6)
+        Me.tpIndicesPlaces.Controls.Add(Me.dgvPlaces)
         Me.tpIndicesPlaces.Location = New System.Drawing.Point(4, 40)
         Me.tpIndicesPlaces.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
         Me.tpIndicesPlaces.Name = "tpIndicesPlaces"
@@ -669,27 +669,27 @@ Partial Class frmDlgIndices
         Me.tpIndicesPlaces.Text = "أماكن"
         Me.tpIndicesPlaces.UseVisualStyleBackColor = True
         '
-        'DataGridView6
+        'dgvPlaces
         '
-        Me.DataGridView6.AllowUserToAddRows = False
-        Me.DataGridView6.AllowUserToDeleteRows = False
-        Me.DataGridView6.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.dgvPlaces.AllowUserToAddRows = False
+        Me.dgvPlaces.AllowUserToDeleteRows = False
+        Me.dgvPlaces.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.DataGridView6.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DataGridView6.Location = New System.Drawing.Point(5, 29)
-        Me.DataGridView6.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.DataGridView6.MultiSelect = False
-        Me.DataGridView6.Name = "DataGridView6"
-        Me.DataGridView6.ReadOnly = True
-        Me.DataGridView6.RowHeadersWidth = 25
-        Me.DataGridView6.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.DataGridView6.Size = New System.Drawing.Size(385, 259)
-        Me.DataGridView6.TabIndex = 1
+        Me.dgvPlaces.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dgvPlaces.Location = New System.Drawing.Point(5, 29)
+        Me.dgvPlaces.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
+        Me.dgvPlaces.MultiSelect = False
+        Me.dgvPlaces.Name = "dgvPlaces"
+        Me.dgvPlaces.ReadOnly = True
+        Me.dgvPlaces.RowHeadersWidth = 25
+        Me.dgvPlaces.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.dgvPlaces.Size = New System.Drawing.Size(385, 259)
+        Me.dgvPlaces.TabIndex = 1
         '
         'tpIndicesTribesGroups
         '
-        Me.tpIndicesTribesGroups.Controls.Add(Me.DataGridView7)
+        Me.tpIndicesTribesGroups.Controls.Add(Me.dgvTribesGroups)
         Me.tpIndicesTribesGroups.Location = New System.Drawing.Point(4, 40)
         Me.tpIndicesTribesGroups.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
         Me.tpIndicesTribesGroups.Name = "tpIndicesTribesGroups"
@@ -698,27 +698,27 @@ Partial Class frmDlgIndices
         Me.tpIndicesTribesGroups.Text = "قبائل وجماعات"
         Me.tpIndicesTribesGroups.UseVisualStyleBackColor = True
         '
-        'DataGridView7
+        'dgvTribesGroups
         '
-        Me.DataGridView7.AllowUserToAddRows = False
-        Me.DataGridView7.AllowUserToDeleteRows = False
-        Me.DataGridView7.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.dgvTribesGroups.AllowUserToAddRows = False
+        Me.dgvTribesGroups.AllowUserToDeleteRows = False
+        Me.dgvTribesGroups.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.DataGridView7.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DataGridView7.Location = New System.Drawing.Point(5, 29)
-        Me.DataGridView7.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.DataGridView7.MultiSelect = False
-        Me.DataGridView7.Name = "DataGridView7"
-        Me.DataGridView7.ReadOnly = True
-        Me.DataGridView7.RowHeadersWidth = 25
-        Me.DataGridView7.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.DataGridView7.Size = New System.Drawing.Size(385, 259)
-        Me.DataGridView7.TabIndex = 1
+        Me.dgvTribesGroups.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dgvTribesGroups.Location = New System.Drawing.Point(5, 29)
+        Me.dgvTribesGroups.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
+        Me.dgvTribesGroups.MultiSelect = False
+        Me.dgvTribesGroups.Name = "dgvTribesGroups"
+        Me.dgvTribesGroups.ReadOnly = True
+        Me.dgvTribesGroups.RowHeadersWidth = 25
+        Me.dgvTribesGroups.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.dgvTribesGroups.Size = New System.Drawing.Size(385, 259)
+        Me.dgvTribesGroups.TabIndex = 1
         '
         'tpIndicesHadiths
         '
-        Me.tpIndicesHadiths.Controls.Add(Me.DataGridView8)
+        Me.tpIndicesHadiths.Controls.Add(Me.dgvHadiths)
         Me.tpIndicesHadiths.Location = New System.Drawing.Point(4, 40)
         Me.tpIndicesHadiths.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
         Me.tpIndicesHadiths.Name = "tpIndicesHadiths"
@@ -727,27 +727,27 @@ Partial Class frmDlgIndices
         Me.tpIndicesHadiths.Text = "أحاديث"
         Me.tpIndicesHadiths.UseVisualStyleBackColor = True
         '
-        'DataGridView8
+        'dgvHadiths
         '
-        Me.DataGridView8.AllowUserToAddRows = False
-        Me.DataGridView8.AllowUserToDeleteRows = False
-        Me.DataGridView8.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.dgvHadiths.AllowUserToAddRows = False
+        Me.dgvHadiths.AllowUserToDeleteRows = False
+        Me.dgvHadiths.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.DataGridView8.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DataGridView8.Location = New System.Drawing.Point(5, 29)
-        Me.DataGridView8.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.DataGridView8.MultiSelect = False
-        Me.DataGridView8.Name = "DataGridView8"
-        Me.DataGridView8.ReadOnly = True
-        Me.DataGridView8.RowHeadersWidth = 25
-        Me.DataGridView8.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.DataGridView8.Size = New System.Drawing.Size(385, 259)
-        Me.DataGridView8.TabIndex = 1
+        Me.dgvHadiths.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dgvHadiths.Location = New System.Drawing.Point(5, 29)
+        Me.dgvHadiths.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
+        Me.dgvHadiths.MultiSelect = False
+        Me.dgvHadiths.Name = "dgvHadiths"
+        Me.dgvHadiths.ReadOnly = True
+        Me.dgvHadiths.RowHeadersWidth = 25
+        Me.dgvHadiths.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.dgvHadiths.Size = New System.Drawing.Size(385, 259)
+        Me.dgvHadiths.TabIndex = 1
         '
         'tpIndicesPoetry
         '
-        Me.tpIndicesPoetry.Controls.Add(Me.DataGridView9)
+        Me.tpIndicesPoetry.Controls.Add(Me.dgvPoetry)
         Me.tpIndicesPoetry.Location = New System.Drawing.Point(4, 58)
         Me.tpIndicesPoetry.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
         Me.tpIndicesPoetry.Name = "tpIndicesPoetry"
@@ -756,23 +756,23 @@ Partial Class frmDlgIndices
         Me.tpIndicesPoetry.Text = "شعر"
         Me.tpIndicesPoetry.UseVisualStyleBackColor = True
         '
-        'DataGridView9
+        'dgvPoetry
         '
-        Me.DataGridView9.AllowUserToAddRows = False
-        Me.DataGridView9.AllowUserToDeleteRows = False
-        Me.DataGridView9.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.dgvPoetry.AllowUserToAddRows = False
+        Me.dgvPoetry.AllowUserToDeleteRows = False
+        Me.dgvPoetry.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.DataGridView9.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DataGridView9.Location = New System.Drawing.Point(5, 29)
-        Me.DataGridView9.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.DataGridView9.MultiSelect = False
-        Me.DataGridView9.Name = "DataGridView9"
-        Me.DataGridView9.ReadOnly = True
-        Me.DataGridView9.RowHeadersWidth = 25
-        Me.DataGridView9.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.DataGridView9.Size = New System.Drawing.Size(385, 223)
-        Me.DataGridView9.TabIndex = 1
+        Me.dgvPoetry.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dgvPoetry.Location = New System.Drawing.Point(5, 29)
+        Me.dgvPoetry.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
+        Me.dgvPoetry.MultiSelect = False
+        Me.dgvPoetry.Name = "dgvPoetry"
+        Me.dgvPoetry.ReadOnly = True
+        Me.dgvPoetry.RowHeadersWidth = 25
+        Me.dgvPoetry.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.dgvPoetry.Size = New System.Drawing.Size(385, 223)
+        Me.dgvPoetry.TabIndex = 1
         '
         'frmDlgIndices
         '
@@ -800,7 +800,7 @@ Partial Class frmDlgIndices
         Me.tpIndicesAngels.ResumeLayout(False)
         CType(Me.dgvAngels, System.ComponentModel.ISupportInitialize).EndInit()
         Me.tpIndicesProphets.ResumeLayout(False)
-        CType(Me.DataGridView3, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvProphets, System.ComponentModel.ISupportInitialize).EndInit()
         Me.tpIndicesMen.ResumeLayout(False)
         Me.tpIndicesMen.PerformLayout()
         CType(Me.dgvMen, System.ComponentModel.ISupportInitialize).EndInit()
@@ -808,13 +808,13 @@ Partial Class frmDlgIndices
         Me.tpIndicesWomen.PerformLayout()
         CType(Me.dgvWomen, System.ComponentModel.ISupportInitialize).EndInit()
         Me.tpIndicesPlaces.ResumeLayout(False)
-        CType(Me.DataGridView6, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvPlaces, System.ComponentModel.ISupportInitialize).EndInit()
         Me.tpIndicesTribesGroups.ResumeLayout(False)
-        CType(Me.DataGridView7, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvTribesGroups, System.ComponentModel.ISupportInitialize).EndInit()
         Me.tpIndicesHadiths.ResumeLayout(False)
-        CType(Me.DataGridView8, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvHadiths, System.ComponentModel.ISupportInitialize).EndInit()
         Me.tpIndicesPoetry.ResumeLayout(False)
-        CType(Me.DataGridView9, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvPoetry, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -848,7 +848,7 @@ Partial Class frmDlgIndices
     Friend tpIndicesAngels As System.Windows.Forms.TabPage
     Friend dgvAngels As System.Windows.Forms.DataGridView
     Friend tpIndicesProphets As System.Windows.Forms.TabPage
-    Friend DataGridView3 As System.Windows.Forms.DataGridView
+    Friend dgvProphets As System.Windows.Forms.DataGridView
     Friend tpIndicesMen As System.Windows.Forms.TabPage
     Private label4 As System.Windows.Forms.Label
     Friend WithEvents btnMenUnsearch As System.Windows.Forms.Button
@@ -864,13 +864,13 @@ Partial Class frmDlgIndices
     Friend lblWomenCount As System.Windows.Forms.Label
     Friend dgvWomen As System.Windows.Forms.DataGridView
     Friend tpIndicesPlaces As System.Windows.Forms.TabPage
-    Friend DataGridView6 As System.Windows.Forms.DataGridView
+    Friend dgvPlaces As System.Windows.Forms.DataGridView
     Friend tpIndicesTribesGroups As System.Windows.Forms.TabPage
-    Friend DataGridView7 As System.Windows.Forms.DataGridView
+    Friend dgvTribesGroups As System.Windows.Forms.DataGridView
     Friend tpIndicesHadiths As System.Windows.Forms.TabPage
-    Friend DataGridView8 As System.Windows.Forms.DataGridView
+    Friend dgvHadiths As System.Windows.Forms.DataGridView
     Friend tpIndicesPoetry As System.Windows.Forms.TabPage
-    Friend DataGridView9 As System.Windows.Forms.DataGridView
+    Friend dgvPoetry As System.Windows.Forms.DataGridView
     Private dgvcVersesID As System.Windows.Forms.DataGridViewTextBoxColumn
     Private dgvcVersesText As System.Windows.Forms.DataGridViewTextBoxColumn
     Private dgvcVersesSuraNo As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -92,7 +92,7 @@ Partial Class frmPaneAnalysis
         Me.label5 = New System.Windows.Forms.Label()
         Me.btnHadithSharkhLoadPosition = New System.Windows.Forms.Button()
         Me.lblNoAnalysis = New System.Windows.Forms.Label()
-        Me.tsPaneAnalysis = New System.Windows.Forms.ToolTip(Me.components)
+        Me.ttPaneAnalysis = New System.Windows.Forms.ToolTip(Me.components)
         Me.tabAnalysis.SuspendLayout()
         Me.tpAyatTafseer.SuspendLayout()
         Me.splitContainer1.Panel1.SuspendLayout()
@@ -157,7 +157,7 @@ Partial Class frmPaneAnalysis
         Me.btnAyatTafseerPrev.Name = "btnAyatTafseerPrev"
         Me.btnAyatTafseerPrev.Size = New System.Drawing.Size(30, 22)
         Me.btnAyatTafseerPrev.TabIndex = 5
-        Me.tsPaneAnalysis.SetToolTip(Me.btnAyatTafseerPrev, "سابق")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnAyatTafseerPrev, "سابق")
         Me.btnAyatTafseerPrev.UseVisualStyleBackColor = True
         '
         'btnAyatTafseerNext
@@ -168,7 +168,7 @@ Partial Class frmPaneAnalysis
         Me.btnAyatTafseerNext.Name = "btnAyatTafseerNext"
         Me.btnAyatTafseerNext.Size = New System.Drawing.Size(30, 22)
         Me.btnAyatTafseerNext.TabIndex = 4
-        Me.tsPaneAnalysis.SetToolTip(Me.btnAyatTafseerNext, "تالي")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnAyatTafseerNext, "تالي")
         Me.btnAyatTafseerNext.UseVisualStyleBackColor = True
         '
         'btnAyatTafseerFullScreen
@@ -179,7 +179,7 @@ Partial Class frmPaneAnalysis
         Me.btnAyatTafseerFullScreen.Name = "btnAyatTafseerFullScreen"
         Me.btnAyatTafseerFullScreen.Size = New System.Drawing.Size(30, 22)
         Me.btnAyatTafseerFullScreen.TabIndex = 3
-        Me.tsPaneAnalysis.SetToolTip(Me.btnAyatTafseerFullScreen, "ملء الشاشة")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnAyatTafseerFullScreen, "ملء الشاشة")
         Me.btnAyatTafseerFullScreen.UseVisualStyleBackColor = True
         '
         'btnAyatTafseerLoadPosition
@@ -190,7 +190,7 @@ Partial Class frmPaneAnalysis
         Me.btnAyatTafseerLoadPosition.Name = "btnAyatTafseerLoadPosition"
         Me.btnAyatTafseerLoadPosition.Size = New System.Drawing.Size(30, 22)
         Me.btnAyatTafseerLoadPosition.TabIndex = 3
-        Me.tsPaneAnalysis.SetToolTip(Me.btnAyatTafseerLoadPosition, "عرض الكتاب")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnAyatTafseerLoadPosition, "عرض الكتاب")
         Me.btnAyatTafseerLoadPosition.UseVisualStyleBackColor = True
         '
         'splitContainer1
@@ -432,7 +432,7 @@ Partial Class frmPaneAnalysis
         Me.btnHadithTakhreejFullScreen.Name = "btnHadithTakhreejFullScreen"
         Me.btnHadithTakhreejFullScreen.Size = New System.Drawing.Size(30, 22)
         Me.btnHadithTakhreejFullScreen.TabIndex = 21
-        Me.tsPaneAnalysis.SetToolTip(Me.btnHadithTakhreejFullScreen, "ملء الشاشة")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnHadithTakhreejFullScreen, "ملء الشاشة")
         Me.btnHadithTakhreejFullScreen.UseVisualStyleBackColor = True
         '
         'btnHadithTakhreejPrev
@@ -443,7 +443,7 @@ Partial Class frmPaneAnalysis
         Me.btnHadithTakhreejPrev.Name = "btnHadithTakhreejPrev"
         Me.btnHadithTakhreejPrev.Size = New System.Drawing.Size(30, 22)
         Me.btnHadithTakhreejPrev.TabIndex = 20
-        Me.tsPaneAnalysis.SetToolTip(Me.btnHadithTakhreejPrev, "سابق")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnHadithTakhreejPrev, "سابق")
         Me.btnHadithTakhreejPrev.UseVisualStyleBackColor = True
         '
         'btnHadithTakhreejNext
@@ -454,7 +454,7 @@ Partial Class frmPaneAnalysis
         Me.btnHadithTakhreejNext.Name = "btnHadithTakhreejNext"
         Me.btnHadithTakhreejNext.Size = New System.Drawing.Size(30, 22)
         Me.btnHadithTakhreejNext.TabIndex = 19
-        Me.tsPaneAnalysis.SetToolTip(Me.btnHadithTakhreejNext, "تالي")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnHadithTakhreejNext, "تالي")
         Me.btnHadithTakhreejNext.UseVisualStyleBackColor = True
         '
         'btnHadithTakhreejLoadPosition
@@ -465,7 +465,7 @@ Partial Class frmPaneAnalysis
         Me.btnHadithTakhreejLoadPosition.Name = "btnHadithTakhreejLoadPosition"
         Me.btnHadithTakhreejLoadPosition.Size = New System.Drawing.Size(30, 22)
         Me.btnHadithTakhreejLoadPosition.TabIndex = 18
-        Me.tsPaneAnalysis.SetToolTip(Me.btnHadithTakhreejLoadPosition, "عرض الكتاب")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnHadithTakhreejLoadPosition, "عرض الكتاب")
         Me.btnHadithTakhreejLoadPosition.UseVisualStyleBackColor = True
         '
         'label6
@@ -502,7 +502,7 @@ Partial Class frmPaneAnalysis
         Me.btnFamousFullScreen.Name = "btnFamousFullScreen"
         Me.btnFamousFullScreen.Size = New System.Drawing.Size(30, 22)
         Me.btnFamousFullScreen.TabIndex = 23
-        Me.tsPaneAnalysis.SetToolTip(Me.btnFamousFullScreen, "ملء الشاشة")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnFamousFullScreen, "ملء الشاشة")
         Me.btnFamousFullScreen.UseVisualStyleBackColor = True
         '
         'btnFamousPrev
@@ -513,7 +513,7 @@ Partial Class frmPaneAnalysis
         Me.btnFamousPrev.Name = "btnFamousPrev"
         Me.btnFamousPrev.Size = New System.Drawing.Size(30, 22)
         Me.btnFamousPrev.TabIndex = 22
-        Me.tsPaneAnalysis.SetToolTip(Me.btnFamousPrev, "سابق")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnFamousPrev, "سابق")
         Me.btnFamousPrev.UseVisualStyleBackColor = True
         '
         'btnFamousNext
@@ -524,7 +524,7 @@ Partial Class frmPaneAnalysis
         Me.btnFamousNext.Name = "btnFamousNext"
         Me.btnFamousNext.Size = New System.Drawing.Size(30, 22)
         Me.btnFamousNext.TabIndex = 21
-        Me.tsPaneAnalysis.SetToolTip(Me.btnFamousNext, "تالي")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnFamousNext, "تالي")
         Me.btnFamousNext.UseVisualStyleBackColor = True
         '
         'btnFamousLoadPosition
@@ -535,7 +535,7 @@ Partial Class frmPaneAnalysis
         Me.btnFamousLoadPosition.Name = "btnFamousLoadPosition"
         Me.btnFamousLoadPosition.Size = New System.Drawing.Size(30, 22)
         Me.btnFamousLoadPosition.TabIndex = 19
-        Me.tsPaneAnalysis.SetToolTip(Me.btnFamousLoadPosition, "عرض الكتاب")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnFamousLoadPosition, "عرض الكتاب")
         Me.btnFamousLoadPosition.UseVisualStyleBackColor = True
         Me.btnFamousLoadPosition.Visible = False
         '
@@ -588,7 +588,7 @@ Partial Class frmPaneAnalysis
         Me.btnGhareebFullScreen.Name = "btnGhareebFullScreen"
         Me.btnGhareebFullScreen.Size = New System.Drawing.Size(30, 22)
         Me.btnGhareebFullScreen.TabIndex = 24
-        Me.tsPaneAnalysis.SetToolTip(Me.btnGhareebFullScreen, "ملء الشاشة")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnGhareebFullScreen, "ملء الشاشة")
         Me.btnGhareebFullScreen.UseVisualStyleBackColor = True
         '
         'btnGhareebPrev
@@ -599,7 +599,7 @@ Partial Class frmPaneAnalysis
         Me.btnGhareebPrev.Name = "btnGhareebPrev"
         Me.btnGhareebPrev.Size = New System.Drawing.Size(30, 22)
         Me.btnGhareebPrev.TabIndex = 22
-        Me.tsPaneAnalysis.SetToolTip(Me.btnGhareebPrev, "سابق")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnGhareebPrev, "سابق")
         Me.btnGhareebPrev.UseVisualStyleBackColor = True
         '
         'btnGhareebNext
@@ -610,7 +610,7 @@ Partial Class frmPaneAnalysis
         Me.btnGhareebNext.Name = "btnGhareebNext"
         Me.btnGhareebNext.Size = New System.Drawing.Size(30, 22)
         Me.btnGhareebNext.TabIndex = 21
-        Me.tsPaneAnalysis.SetToolTip(Me.btnGhareebNext, "تالي")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnGhareebNext, "تالي")
         Me.btnGhareebNext.UseVisualStyleBackColor = True
         '
         'btnGhareebLoadPosition
@@ -621,7 +621,7 @@ Partial Class frmPaneAnalysis
         Me.btnGhareebLoadPosition.Name = "btnGhareebLoadPosition"
         Me.btnGhareebLoadPosition.Size = New System.Drawing.Size(30, 22)
         Me.btnGhareebLoadPosition.TabIndex = 20
-        Me.tsPaneAnalysis.SetToolTip(Me.btnGhareebLoadPosition, "عرض الكتاب")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnGhareebLoadPosition, "عرض الكتاب")
         Me.btnGhareebLoadPosition.UseVisualStyleBackColor = True
         '
         'wbGhareeb
@@ -672,7 +672,7 @@ Partial Class frmPaneAnalysis
         Me.btnSubjectsPrev.Name = "btnSubjectsPrev"
         Me.btnSubjectsPrev.Size = New System.Drawing.Size(30, 22)
         Me.btnSubjectsPrev.TabIndex = 23
-        Me.tsPaneAnalysis.SetToolTip(Me.btnSubjectsPrev, "سابق")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnSubjectsPrev, "سابق")
         Me.btnSubjectsPrev.UseVisualStyleBackColor = True
         '
         'btnSubjectsNext
@@ -683,7 +683,7 @@ Partial Class frmPaneAnalysis
         Me.btnSubjectsNext.Name = "btnSubjectsNext"
         Me.btnSubjectsNext.Size = New System.Drawing.Size(30, 22)
         Me.btnSubjectsNext.TabIndex = 22
-        Me.tsPaneAnalysis.SetToolTip(Me.btnSubjectsNext, "تالي")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnSubjectsNext, "تالي")
         Me.btnSubjectsNext.UseVisualStyleBackColor = True
         '
         'btnSubjectsLoadTree
@@ -694,7 +694,7 @@ Partial Class frmPaneAnalysis
         Me.btnSubjectsLoadTree.Name = "btnSubjectsLoadTree"
         Me.btnSubjectsLoadTree.Size = New System.Drawing.Size(30, 22)
         Me.btnSubjectsLoadTree.TabIndex = 21
-        Me.tsPaneAnalysis.SetToolTip(Me.btnSubjectsLoadTree, "شجرة الموضوعات")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnSubjectsLoadTree, "شجرة الموضوعات")
         Me.btnSubjectsLoadTree.UseVisualStyleBackColor = True
         '
         'dgvSubjects
@@ -867,7 +867,7 @@ Partial Class frmPaneAnalysis
         Me.btnHadithSharkhFullScreen.Name = "btnHadithSharkhFullScreen"
         Me.btnHadithSharkhFullScreen.Size = New System.Drawing.Size(30, 22)
         Me.btnHadithSharkhFullScreen.TabIndex = 24
-        Me.tsPaneAnalysis.SetToolTip(Me.btnHadithSharkhFullScreen, "ملء الشاشة")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnHadithSharkhFullScreen, "ملء الشاشة")
         Me.btnHadithSharkhFullScreen.UseVisualStyleBackColor = True
         '
         'label5
@@ -888,7 +888,7 @@ Partial Class frmPaneAnalysis
         Me.btnHadithSharkhLoadPosition.Name = "btnHadithSharkhLoadPosition"
         Me.btnHadithSharkhLoadPosition.Size = New System.Drawing.Size(30, 22)
         Me.btnHadithSharkhLoadPosition.TabIndex = 22
-        Me.tsPaneAnalysis.SetToolTip(Me.btnHadithSharkhLoadPosition, "عرض الكتاب")
+        Me.ttPaneAnalysis.SetToolTip(Me.btnHadithSharkhLoadPosition, "عرض الكتاب")
         Me.btnHadithSharkhLoadPosition.UseVisualStyleBackColor = True
         '
         'lblNoAnalysis
@@ -1006,7 +1006,7 @@ Partial Class frmPaneAnalysis
     Private dgvcHadithSharkhParagraphID As System.Windows.Forms.DataGridViewTextBoxColumn
     Private dgvcHadithSharkhPart As System.Windows.Forms.DataGridViewTextBoxColumn
     Private dgvcHadithSharkhPageFrom As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private tsPaneAnalysis As System.Windows.Forms.ToolTip
+    Private ttPaneAnalysis As System.Windows.Forms.ToolTip
     Private dgvcAyatTafseerBookID As System.Windows.Forms.DataGridViewTextBoxColumn
     Private dgvcAyatTafseerBookName As System.Windows.Forms.DataGridViewTextBoxColumn
     Private dgvcAyatTafseerID As System.Windows.Forms.DataGridViewTextBoxColumn
