@@ -68,20 +68,20 @@ Public Class frmChildBook
         m_paneComment.Title = "تعليق المستخدم"
         m_paneComment.Options = PaneOptions.PaneNoFloatable Or PaneOptions.PaneNoCloseable Or PaneOptions.PaneNoHideable
 
-        Dim pane1 As Pane
-        pane1 = DockingPaneManager.CreatePane(40300, 250, 120, DockingDirection.DockRightOf, Nothing)
-        pane1.Title = "فهرس الكتاب"
-        pane1.Options = PaneOptions.PaneNoFloatable Or PaneOptions.PaneNoCloseable
+        Dim paneIndex As Pane
+        paneIndex = DockingPaneManager.CreatePane(40300, 250, 120, DockingDirection.DockRightOf, Nothing)
+        paneIndex.Title = "فهرس الكتاب"
+        paneIndex.Options = PaneOptions.PaneNoFloatable Or PaneOptions.PaneNoCloseable
 
-        Dim pane2 As Pane
-        If m_frmpneSearch Is Nothing = False Then
-            pane2 = DockingPaneManager.CreatePane(40600, 210, 250, DockingDirection.DockBottomOf, Nothing)
-            pane2.Title = "نتائج البحث"
-            pane2.Options = PaneOptions.PaneNoFloatable Or PaneOptions.PaneNoCloseable
+        Dim paneSearch As Pane
+        If m_frmpneSearch IsNot Nothing Then
+            paneSearch = DockingPaneManager.CreatePane(40600, 210, 250, DockingDirection.DockBottomOf, Nothing)
+            paneSearch.Title = "نتائج البحث"
+            paneSearch.Options = PaneOptions.PaneNoFloatable Or PaneOptions.PaneNoCloseable
 
             ' Only when a search pane exists, the analysis pane moves to the left of the search
             ' results.
-            DockingPaneManager.DockPane(m_paneAnalysis, 210, 250, DockingDirection.DockLeftOf, pane2)
+            DockingPaneManager.DockPane(m_paneAnalysis, 210, 250, DockingDirection.DockLeftOf, paneSearch)
         End If
 
         DockingPaneManager.AttachPane(m_paneComment, m_paneAnalysis)
@@ -223,7 +223,7 @@ Public Class frmChildBook
 
     Private Sub frmChildBook_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         ' Clear the analyzers of the document.
-        If m_doc Is Nothing = False Then
+        If m_doc IsNot Nothing Then
             m_doc.AnalyzersClear()
         End If
 

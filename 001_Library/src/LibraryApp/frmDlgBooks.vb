@@ -8,13 +8,13 @@ Public Class frmDlgBooks
             If rcBooks.SelectedRows.Count = 0 Then Return -1
             ' The first selected row's item 0 is the hidden id column. Fix truncates toward zero
             ' before CInt, so 12.7 gives 12 rather than a rounded 13. -1 means no selection.
-            Return CInt(Fix(rcBooks.SelectedRows.Row(0).Record.Item(0).Value))
+            Return CInt(Fix(rcBooks.SelectedRows.Row(0).Record.Item(Library.ColumnsBooks.ID).Value))
         End Get
     End Property
     ReadOnly Property BookName() As String
         Get
             If rcBooks.SelectedRows.Count = 0 Then Return ""
-            Return rcBooks.SelectedRows.Row(0).Record.Item(1).Value.ToString
+            Return rcBooks.SelectedRows.Row(0).Record.Item(Library.ColumnsBooks.BookName).Value.ToString
         End Get
     End Property
 #End Region
@@ -64,7 +64,6 @@ Public Class frmDlgBooks
     '------------------------------------Load Sub------------------------------------------
     Private Sub frmDlgBooks_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Row As Integer
-        Dim Item As XtremeReportControl.ReportRecordItem
         Dim RowRecord As XtremeReportControl.ReportRecord
 
         ' Setting Checked raises rbtnGroupingBook_CheckedChanged, which clears grouping and
@@ -80,19 +79,19 @@ Public Class frmDlgBooks
             ' AddItem order sets the item index, so the thirteen calls must stay in column order 0
             ' to 12.
             RowRecord = rcBooks.Records.Add
-            Item = RowRecord.AddItem(dt.GetItem(Row, 0))
-            Item = RowRecord.AddItem(dt.GetItem(Row, 1))
-            Item = RowRecord.AddItem(dt.GetItem(Row, 2))
-            Item = RowRecord.AddItem(dt.GetItem(Row, 3))
-            Item = RowRecord.AddItem(dt.GetItem(Row, 4))
-            Item = RowRecord.AddItem(dt.GetItem(Row, 5))
-            Item = RowRecord.AddItem(dt.GetItem(Row, 6))
-            Item = RowRecord.AddItem(dt.GetItem(Row, 7))
-            Item = RowRecord.AddItem(dt.GetItem(Row, 8))
-            Item = RowRecord.AddItem(dt.GetItem(Row, 9))
-            Item = RowRecord.AddItem(dt.GetItem(Row, 10))
-            Item = RowRecord.AddItem(dt.GetItem(Row, 11))
-            Item = RowRecord.AddItem(dt.GetItem(Row, 12))
+            RowRecord.AddItem(dt.GetItem(Row, 0))
+            RowRecord.AddItem(dt.GetItem(Row, 1))
+            RowRecord.AddItem(dt.GetItem(Row, 2))
+            RowRecord.AddItem(dt.GetItem(Row, 3))
+            RowRecord.AddItem(dt.GetItem(Row, 4))
+            RowRecord.AddItem(dt.GetItem(Row, 5))
+            RowRecord.AddItem(dt.GetItem(Row, 6))
+            RowRecord.AddItem(dt.GetItem(Row, 7))
+            RowRecord.AddItem(dt.GetItem(Row, 8))
+            RowRecord.AddItem(dt.GetItem(Row, 9))
+            RowRecord.AddItem(dt.GetItem(Row, 10))
+            RowRecord.AddItem(dt.GetItem(Row, 11))
+            RowRecord.AddItem(dt.GetItem(Row, 12))
         Next
 
         rcBooks.Populate() 'create report 
@@ -171,14 +170,12 @@ Public Class frmDlgBooks
     End Sub
     Private Sub rbtnGroupingSubject_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbtnGroupingSubject.CheckedChanged
         rcBooks.GroupsOrder.DeleteAll()
-        ' Column 7 is the subject column added in the constructor.
-        rcBooks.GroupsOrder.Add(rcBooks.Columns.Column(7))
+        rcBooks.GroupsOrder.Add(rcBooks.Columns.Column(Library.ColumnsBooks.Subject))
         rcBooks.Populate()
     End Sub
     Private Sub rbtnGroupingAuthor_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbtnGroupingAuthor.CheckedChanged
         rcBooks.GroupsOrder.DeleteAll()
-        ' Column 2 is the author column.
-        rcBooks.GroupsOrder.Add(rcBooks.Columns.Column(2))
+        rcBooks.GroupsOrder.Add(rcBooks.Columns.Column(Library.ColumnsBooks.Auteur))
         rcBooks.Populate()
     End Sub
 #End Region
@@ -193,11 +190,11 @@ Public Class frmDlgBooks
         End If
         ' Items 8 and 9 come from hidden columns. The record keeps their values even though the
         ' grid does not show them.
-        txtBookInfo.Text = "اسم االمرجع: " & rcBooks.SelectedRows.Row(0).Record.Item(1).Value.ToString
-        txtBookInfo.Text &= Chr(13) & Chr(10) & "اسم المؤلف: " & rcBooks.SelectedRows.Row(0).Record.Item(2).Value.ToString
-        txtBookInfo.Text &= Chr(13) & Chr(10) & "موضوع المرجع: " & rcBooks.SelectedRows.Row(0).Record.Item(7).Value.ToString
-        txtBookInfo.Text &= Chr(13) & Chr(10) & "عدد الأجزاء: " & rcBooks.SelectedRows.Row(0).Record.Item(8).Value.ToString
-        txtBookInfo.Text &= Chr(13) & Chr(10) & "الناشر: " & rcBooks.SelectedRows.Row(0).Record.Item(9).Value.ToString
+        txtBookInfo.Text = "اسم االمرجع: " & rcBooks.SelectedRows.Row(0).Record.Item(Library.ColumnsBooks.BookName).Value.ToString
+        txtBookInfo.Text &= Chr(13) & Chr(10) & "اسم المؤلف: " & rcBooks.SelectedRows.Row(0).Record.Item(Library.ColumnsBooks.Auteur).Value.ToString
+        txtBookInfo.Text &= Chr(13) & Chr(10) & "موضوع المرجع: " & rcBooks.SelectedRows.Row(0).Record.Item(Library.ColumnsBooks.Subject).Value.ToString
+        txtBookInfo.Text &= Chr(13) & Chr(10) & "عدد الأجزاء: " & rcBooks.SelectedRows.Row(0).Record.Item(Library.ColumnsBooks.Parts).Value.ToString
+        txtBookInfo.Text &= Chr(13) & Chr(10) & "الناشر: " & rcBooks.SelectedRows.Row(0).Record.Item(Library.ColumnsBooks.Publisher).Value.ToString
     End Sub
 #End Region
 

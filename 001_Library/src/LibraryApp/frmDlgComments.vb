@@ -93,7 +93,7 @@ Public Class frmDlgComments
     End Function
 
     ' Event handlers
-    Private Sub frmDlgBooks_Load(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub frmDlgComments_Load(ByVal sender As Object, ByVal e As System.EventArgs) _
                                             Handles MyBase.Load
         ' Load tables
         Comments_PositionChanged(Nothing, Nothing)
