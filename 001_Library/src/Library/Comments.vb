@@ -92,13 +92,13 @@ Namespace Library
     Public Sub Add(ByVal oBookID As Object, ByVal oParagraphID As Object, ByVal oParagraph As Object, ByVal oComment As Object)
       Dim rowFind As DataRow = m_dt.Rows.Find(oBookID.ToString() + "," + oParagraphID.ToString())
       If rowFind Is Nothing Then
-        Dim dataRow As DataRow = m_dt.NewRow()
-        dataRow("ID") = oBookID.ToString() + "," + oParagraphID.ToString()
-        dataRow("BookID") = oBookID
-        dataRow("ParagraphID") = oParagraphID
-        dataRow("Paragraph") = oParagraph
-        dataRow("Comment") = oComment
-        m_dt.Rows.Add(dataRow)
+        Dim row As DataRow = m_dt.NewRow()
+        row("ID") = oBookID.ToString() + "," + oParagraphID.ToString()
+        row("BookID") = oBookID
+        row("ParagraphID") = oParagraphID
+        row("Paragraph") = oParagraph
+        row("Comment") = oComment
+        m_dt.Rows.Add(row)
       Else
         rowFind("Comment") = oComment
       End If

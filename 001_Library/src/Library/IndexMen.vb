@@ -198,7 +198,7 @@ Friend Class IndexMen
 
         Dim strTempSearchQuery As String
         Dim strID As String
-        Dim naStringValue() As String
+        Dim straQueryParts() As String
         Dim strSearchQuery As String
         Dim strCountQuery As String
         Dim i As Integer
@@ -216,10 +216,10 @@ Friend Class IndexMen
 
         ' m_strSearchQuery needs two parts split by '$'. With template "a P1$b P1" and ID 7, the
         ' query is "((TextData = Attributes(a 7)) OR (TextData = Attributes(b 7)))".
-        naStringValue = m_strSearchQuery.Split("$"c)
-        strTempSearchQuery = "((" & ColumnsDocsPages.TextData.ToString() & " = Attributes(" & naStringValue(0).Replace("P1", strID) & "))"
+        straQueryParts = m_strSearchQuery.Split("$"c)
+        strTempSearchQuery = "((" & ColumnsDocsPages.TextData.ToString() & " = Attributes(" & straQueryParts(0).Replace("P1", strID) & "))"
         strTempSearchQuery = strTempSearchQuery & " OR " & _
-            "(" & ColumnsDocsPages.TextData.ToString() & " = Attributes(" & naStringValue(1).Replace("P1", strID) & ")))"
+            "(" & ColumnsDocsPages.TextData.ToString() & " = Attributes(" & straQueryParts(1).Replace("P1", strID) & ")))"
         strSearchQuery = strTempSearchQuery
         ' The count query is taken before the book filter is added, so it covers all books.
         strCountQuery = strTempSearchQuery

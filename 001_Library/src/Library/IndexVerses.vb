@@ -199,7 +199,7 @@ Friend Class IndexVerses
         Dim strSuraNo As String
         Dim strAyaNo As String
         Dim strTempSearchQuery As String
-        Dim naStringValue() As String
+        Dim straQueryParts() As String
         Dim strSearchQuery As String
         Dim strCountQuery As String
         Dim i As Integer
@@ -220,10 +220,10 @@ Friend Class IndexVerses
         ' m_strSearchQuery needs two parts split by '$'. With template "a P1 P2$b P1 P2", sura 2
         ' and aya 255, the query is "((TextData=Attributes(a 2 255)) OR (TextData=Attributes(b 2
         ' 255)))".
-        naStringValue = m_strSearchQuery.Split("$"c)
-        strTempSearchQuery = "((" & ColumnsDocsPages.TextData.ToString() & "=Attributes(" & naStringValue(0).Replace("P1", strSuraNo).Replace("P2", strAyaNo) & "))"
+        straQueryParts = m_strSearchQuery.Split("$"c)
+        strTempSearchQuery = "((" & ColumnsDocsPages.TextData.ToString() & "=Attributes(" & straQueryParts(0).Replace("P1", strSuraNo).Replace("P2", strAyaNo) & "))"
         strTempSearchQuery = strTempSearchQuery & " OR " & _
-            "(" & ColumnsDocsPages.TextData.ToString() & "=Attributes(" & naStringValue(1).Replace("P1", strSuraNo).Replace("P2", strAyaNo) & ")))"
+            "(" & ColumnsDocsPages.TextData.ToString() & "=Attributes(" & straQueryParts(1).Replace("P1", strSuraNo).Replace("P2", strAyaNo) & ")))"
         strSearchQuery = strTempSearchQuery
         ' The count query is taken before the book filter is added, so it covers all books.
         strCountQuery = strTempSearchQuery

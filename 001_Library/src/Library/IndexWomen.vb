@@ -26,7 +26,7 @@ Friend Class IndexWomen
 			Return m_strName
 		End Get
 	End Property
-	Public ReadOnly Property [Type]() As IndicesTypes Implements IIndex.Type
+	Public ReadOnly Property Type() As IndicesTypes Implements IIndex.Type
 		Get
 			Return m_type
 		End Get
@@ -115,16 +115,16 @@ Friend Class IndexWomen
 	Public Function SelectedItemSearch(ByVal naBooksIDs() As Integer) As ISearch Implements IIndex.SelectedItemSearch
 		' No current item, as after a filter that matches nothing, gives no search.
 		If (m_table.DefaultBindingSource.Position = -1) Then Return Nothing
-		Dim cIndexIDNew As String = m_table.DefaultDataView.Item(m_table.DefaultBindingSource.Position).Item(ColumnsIndexWomen.ID.ToString).ToString
-		Dim engquery As HECRecordset = New HECRecordset
-		engquery.Attach(m_engtable)
+		Dim strID As String = m_table.DefaultDataView.Item(m_table.DefaultBindingSource.Position).Item(ColumnsIndexWomen.ID.ToString).ToString
+		Dim engrec As HECRecordset = New HECRecordset
+		engrec.Attach(m_engtable)
 
 		' The search query must contain at least one "$". The part before it and the part after it
 		' each become one attribute condition.
-		Dim strSearchQuery() As String = m_strSearchQuery.Split("$"c)
+		Dim straQueryParts() As String = m_strSearchQuery.Split("$"c)
 
-		Dim strEngAttr1 As String = ColumnsDocsPages.TextData.ToString + " = Attributes(" + strSearchQuery(0).Replace("P1", cIndexIDNew) + "))"
-		Dim strEngAttr2 As String = ColumnsDocsPages.TextData.ToString + " = Attributes(" + strSearchQuery(1).Replace("P1", cIndexIDNew) + ")))"
+		Dim strEngAttr1 As String = ColumnsDocsPages.TextData.ToString + " = Attributes(" + straQueryParts(0).Replace("P1", strID) + "))"
+		Dim strEngAttr2 As String = ColumnsDocsPages.TextData.ToString + " = Attributes(" + straQueryParts(1).Replace("P1", strID) + ")))"
 
 		Dim strEngQuery As String
 		Dim strEngAttr As String
@@ -150,9 +150,9 @@ Friend Class IndexWomen
 			strEngQuery += "))"
 		End If
 
-		engquery.Execute(strEngQuery)
+		engrec.Execute(strEngQuery)
 
-		Return New SearchIndices(SearchTypes.Indices, engquery, strEngAttr)
+		Return New SearchIndices(SearchTypes.Indices, engrec, strEngAttr)
 
 	End Function
 End Class

@@ -18,7 +18,7 @@ Public Class ResultSetListSearch
 	End Sub
 	Public ReadOnly Property IsEngine() As Boolean
 		Get
-			Return (Not m_engrs Is Nothing)
+			Return m_engrs IsNot Nothing
 		End Get
 	End Property
 	Public ReadOnly Property RowsCount() As Integer

@@ -110,7 +110,7 @@ Friend Class ResultSetTree
 	''' Text stands for the text column.
 	''' </summary>
 	Public Sub LoadByText(ByVal strText As String, ByVal oStartAfterID As Object)
-		Dim strStartAfterID As String
+		Dim strFoundID As String
 		Dim strEngineQuery As String
 		strEngineQuery = ""
 		If (m_strEngineFixedQuery.Length <> 0) Then strEngineQuery = m_strEngineFixedQuery + " AND "
@@ -119,15 +119,15 @@ Friend Class ResultSetTree
 		m_engrs.Execute(strEngineQuery)
 		' With no match, the ID -1 is used, so the database load returns no rows.
 		If m_engrs.GetRecordCount = 0 Then
-			strStartAfterID = "-1"
+			strFoundID = "-1"
 		Else
 			m_engrs.MoveFirst()
-			strStartAfterID = m_engrs.GetFieldValue2(m_strColID).ToString
+			strFoundID = m_engrs.GetFieldValue2(m_strColID).ToString
 		End If
 		Dim strQuery As String
 		strQuery = "SELECT "
 		strQuery += m_strColumns + " FROM " + m_strTable
-		strQuery += " WHERE (" + m_strColID + " = " + strStartAfterID + ")"
+		strQuery += " WHERE (" + m_strColID + " = " + strFoundID + ")"
 		m_table.Load(strQuery, False)
 		EngineLoad()
 	End Sub

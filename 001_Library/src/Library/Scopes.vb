@@ -94,7 +94,7 @@ Friend Class Scopes
         m_dtScopes = m_ds.Tables.Add("Scopes")
 
         'Create ID column, and arrange it as Primary Key
-        Dim dtcID As DataColumn = m_dtScopes.Columns.Add(ColumnsScopes.ID.ToString(), Type.[GetType]("System.Int32"))
+        Dim dtcID As DataColumn = m_dtScopes.Columns.Add(ColumnsScopes.ID.ToString(), Type.GetType("System.Int32"))
         dtcID.AutoIncrement = True
         dtcID.AutoIncrementSeed = 1
         dtcID.AutoIncrementStep = 1
@@ -103,8 +103,8 @@ Friend Class Scopes
         m_dtScopes.PrimaryKey = New DataColumn() {dtcID}
 
         'Create the rest of columns and fill it with appropriate date
-        m_dtScopes.Columns.Add(ColumnsScopes.Name.ToString(), Type.[GetType]("System.String"))
-        m_dtScopes.Columns.Add(ColumnsScopes.IsFixed.ToString(), Type.[GetType]("System.Boolean"))
+        m_dtScopes.Columns.Add(ColumnsScopes.Name.ToString(), Type.GetType("System.String"))
+        m_dtScopes.Columns.Add(ColumnsScopes.IsFixed.ToString(), Type.GetType("System.Boolean"))
 
         'Create ScopesDetails table
         m_dtScopesDetails = m_ds.Tables.Add("ScopesDetails")
@@ -112,7 +112,7 @@ Friend Class Scopes
         'Create ID column, and arrange it as Primary Key
         Dim dtcDetailID As DataColumn
 
-        dtcDetailID = m_dtScopesDetails.Columns.Add(ColumnsScopesDetails.ID.ToString(), Type.[GetType]("System.Int32"))
+        dtcDetailID = m_dtScopesDetails.Columns.Add(ColumnsScopesDetails.ID.ToString(), Type.GetType("System.Int32"))
         dtcDetailID.AllowDBNull = False
         dtcDetailID.Unique = True
         m_dtScopesDetails.PrimaryKey = New DataColumn() {dtcDetailID}
@@ -121,8 +121,8 @@ Friend Class Scopes
         dtcDetailID.AutoIncrementStep = 1
 
         'Create the rest of columns and fill it with appropriate date
-        m_dtScopesDetails.Columns.Add(ColumnsScopesDetails.ScopeID.ToString(), Type.[GetType]("System.Int32"))
-        m_dtScopesDetails.Columns.Add(ColumnsScopesDetails.BookID.ToString(), Type.[GetType]("System.Int32"))
+        m_dtScopesDetails.Columns.Add(ColumnsScopesDetails.ScopeID.ToString(), Type.GetType("System.Int32"))
+        m_dtScopesDetails.Columns.Add(ColumnsScopesDetails.BookID.ToString(), Type.GetType("System.Int32"))
 
         'Create the default scope (All Books)
         Dim dr As DataRow = m_dtScopes.NewRow()

@@ -136,7 +136,7 @@ Public Class SearchIndices
     End Function
 
     Public Function GetBookID(ByVal nRowIndex As Integer) As Integer Implements ISearch.GetBookID
-        Return CInt((Fix(ItemGet(nRowIndex, ColumnsDocsPages.BookID.ToString()))))
+        Return CInt(Fix(ItemGet(nRowIndex, ColumnsDocsPages.BookID.ToString())))
     End Function
 
     Public Function GetParagraphID(ByVal nRowIndex As Integer) As Integer Implements ISearch.GetParagraphID

@@ -134,7 +134,7 @@ Public Class SearchText
     End Function
 
     Public Function GetBookID(ByVal nRowIndex As Integer) As Integer Implements ISearch.GetBookID
-        Return CInt((Fix(ItemGet(nRowIndex, ColumnsDocsPages.BookID.ToString()))))
+        Return CInt(Fix(ItemGet(nRowIndex, ColumnsDocsPages.BookID.ToString())))
     End Function
 
     Public Function GetParagraphID(ByVal nRowIndex As Integer) As Integer Implements ISearch.GetParagraphID

@@ -46,13 +46,10 @@ Friend Class TreeDataProvider
     ''' </summary>
     ''' <param name="treeview">treeview</param>
     Public Sub LoadRootNodes(treeview As TreeViewStrategy) Implements IDataProvider.LoadRootNodes
-        ' The strategy passed in must be a TreeView.
-        Dim tree As TreeView = CType(treeview, TreeView)
-
-        tree.BeginUpdate()
+        treeview.BeginUpdate()
         ' Root nodes are the rows whose parent ID equals ParentIDValue.
-        Load(tree.Nodes, m_rst.ParentIDValue)
-        tree.EndUpdate()
+        Load(treeview.Nodes, m_rst.ParentIDValue)
+        treeview.EndUpdate()
     End Sub
 
     ''' <summary>
@@ -62,12 +59,11 @@ Friend Class TreeDataProvider
     ''' <param name="node">node</param>
     ''' <param name="e">e</param>
     Public Sub LoadNodes(treeview As TreeViewStrategy, node As TreeNodeBase, e As TreeViewCancelEventArgs) Implements IDataProvider.LoadNodes
-        Dim tree As TreeView = CType(treeview, TreeView)
 
-        tree.BeginUpdate()
+        treeview.BeginUpdate()
         ' A node's Tag holds its ID, which is the parent ID of its children.
-        Load(CType(node, TreeNode).Nodes, CType(node, TreeNode).Tag)
-        tree.EndUpdate()
+        Load(node.Nodes, node.Tag)
+        treeview.EndUpdate()
     End Sub
 
     ''' <summary>
@@ -76,7 +72,7 @@ Friend Class TreeDataProvider
     ''' <param name="node">node</param>
     ''' <returns>Tag</returns>
     Public Function GetNodeID(node As TreeNodeBase) As Object Implements IDataProvider.GetNodeID
-        Return CType(node, TreeNode).Tag
+        Return node.Tag
     End Function
 
     ''' <summary>
@@ -87,7 +83,7 @@ Friend Class TreeDataProvider
     ''' <returns>extra data associated with treenode</returns>
     Public Function GetNodeData(node As TreeNodeBase, ParamArray straColumnsNames As String()) As Object() Implements IDataProvider.GetNodeData
         'get tooltip data
-        m_rst.LoadByID(CType(node, TreeNode).Tag)
+        m_rst.LoadByID(node.Tag)
         ' Returns one value per requested column, in the same order, taken from the first row for
         ' the node's ID. An empty column list gives an empty array.
         Dim oaData As Object() = New Object(straColumnsNames.Length - 1) {}
@@ -111,7 +107,7 @@ Friend Class TreeDataProvider
         If m_rst.RowsCount = 0 Then
             Return Nothing
         End If
-        Return FindByNodeID(treeview, 0)
+        Return FindByRowIndex(treeview, 0)
     End Function
 
     ''' <summary>
@@ -127,13 +123,13 @@ Friend Class TreeDataProvider
             ' ID is passed so the search goes on after it.
             m_rst.LoadByText(strText, Nothing)
         Else
-            m_rst.LoadByText(strText, CType(tnbStartAfterNode, TreeNode).Tag)
+            m_rst.LoadByText(strText, tnbStartAfterNode.Tag)
         End If
 
         If m_rst.RowsCount = 0 Then
             Return Nothing
         End If
-        Return FindByNodeID(treeview, 0)
+        Return FindByRowIndex(treeview, 0)
     End Function
 
     ''' <summary>
@@ -150,7 +146,7 @@ Friend Class TreeDataProvider
             Return Nothing
         End If
 
-        Return FindByNodeID(treeview, m_rst.RowsCount - 1)
+        Return FindByRowIndex(treeview, m_rst.RowsCount - 1)
     End Function
 #End Region
 
@@ -194,7 +190,7 @@ Friend Class TreeDataProvider
     Private Function FindByNodeID(tnc As TreeNodeCollection, oID As Object) As TreeNodeBase
         ' Searches only the direct children of tnc, comparing Tags as integers.
         For Each tnb As TreeNodeBase In tnc
-            If CInt(CType(tnb, TreeNode).Tag) = CInt(oID) Then
+            If CInt(tnb.Tag) = CInt(oID) Then
                 Return tnb
             End If
         Next
@@ -203,18 +199,17 @@ Friend Class TreeDataProvider
     End Function
 
     ''' <summary>
-    ''' Find By NodeID 
+    ''' Find By Row Index
     ''' </summary>
     ''' <param name="treeview">treeview</param>
     ''' <param name="nIndex">Index</param>
     ''' <returns>node</returns>
-    Private Function FindByNodeID(treeview As TreeViewStrategy, nIndex As Integer) As TreeNodeBase
+    Private Function FindByRowIndex(treeview As TreeViewStrategy, nIndex As Integer) As TreeNodeBase
         ' Walks up from the row at nIndex to the root, pushing each ID, then pops from the root
         ' down. Example: target 30 under 20 under root 10 pops 10, 20, 30. Each branch is loaded
         ' before its children are searched.
         Dim oID As Object = m_rst.GetID(nIndex)
         Dim tnb As TreeNodeBase
-        Dim tree As TreeView = CType(treeview, TreeView)
         Dim st As Stack(Of Object) = New Stack(Of Object)
 
         st.Push(oID)
@@ -239,7 +234,7 @@ Friend Class TreeDataProvider
         m_rst.Clear()
 
         'get rootnode
-        tnb = FindByNodeID(tree.Nodes, st.Pop())
+        tnb = FindByNodeID(treeview.Nodes, st.Pop())
 
 
         While st.Count <> 0
@@ -247,10 +242,10 @@ Friend Class TreeDataProvider
                 Cursor.Current = Cursors.WaitCursor
                 ' The dummy is removed before loading so it does not stay among the real children.
                 tnb.RemoveDummyNode()
-                Load(CType(tnb, TreeNode).Nodes, CType(tnb, TreeNode).Tag)
+                Load(tnb.Nodes, tnb.Tag)
                 Cursor.Current = Cursors.Default
             End If
-            tnb = FindByNodeID(CType(tnb, TreeNode).Nodes, st.Pop())
+            tnb = FindByNodeID(tnb.Nodes, st.Pop())
         End While
         Return tnb
     End Function
